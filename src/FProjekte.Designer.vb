@@ -28,7 +28,7 @@ Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
 Me.OK_Button = New System.Windows.Forms.Button()
 Me.cmbProjects = New System.Windows.Forms.ComboBox()
 Me.Label1 = New System.Windows.Forms.Label()
-Me.lstUser = New ISH.ISH_ListView()
+Me.lstUser = New TORTERIO.TORTERIO_ListView()
 Me.colName = New System.Windows.Forms.ColumnHeader()
 Me.cmnuProjects = New System.Windows.Forms.ContextMenuStrip(Me.components)
 Me.mnuDestProj = New System.Windows.Forms.ToolStripMenuItem()
@@ -203,7 +203,7 @@ Me.cmdAdd.UseVisualStyleBackColor = True
 Me.txtDesc.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-Me.txtDesc.BackColor = ISH.ISH_Theming.Theming.CurrentTheme.InfoColor
+Me.txtDesc.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
 Me.TableLayoutPanel2.SetColumnSpan(Me.txtDesc, 3)
 Me.txtDesc.Location = New System.Drawing.Point(3, 243)
 Me.txtDesc.Multiline = True

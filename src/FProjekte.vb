@@ -1,12 +1,12 @@
-Imports ISH.XMLStructure
-Imports ISH.Crypto
+Imports TORTERIO.XMLStructure
+Imports TORTERIO.Crypto
 
 Public Class FProjekte
 
-    Private m_ds As ISHDataSource
+    Private m_ds As TORTERIODataSource
     Private m_key As String
 
-    Public Sub New(ByVal ds As ISHDataSource)
+    Public Sub New(ByVal ds As TORTERIODataSource)
         InitializeComponent()
         m_ds = ds
     End Sub
@@ -16,7 +16,7 @@ Public Class FProjekte
         ' The key is derived on every load, and it must match the one used when rows were written,
         ' or stored names and descriptions cannot be decrypted. 32 bytes become a 44-character
         ' Base64 string.
-        m_key = Convert.ToBase64String(ISH.Crypto.PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>"))
+        m_key = Convert.ToBase64String(TORTERIO.Crypto.PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>"))
         FillCmb()
         FillCmdBaup()
         FillList()
@@ -28,7 +28,7 @@ Public Class FProjekte
         dtProj.Columns.Add("ID", GetType(String))
         dtProj.Columns.Add("UpperName", GetType(String))
         For Each r As DataRow In dtProj.Rows
-            r("Name") = ISH.Crypto.AESCrypto.Decrypt(r("Name"), m_key)
+            r("Name") = TORTERIO.Crypto.AESCrypto.Decrypt(r("Name"), m_key)
             ' The value member is the decrypted name itself. Only the placeholder row uses -1,
             ' stored as the string "-1".
             r("ID") = r("Name")
@@ -87,8 +87,8 @@ Public Class FProjekte
         Dim l_sqlString As String = "SELECT * FROM ATB_Projekte"
         Dim dt As DataTable = m_ds.RunQuery(l_sqlString)
         For Each row As DataRow In dt.Rows
-            row("Name") = ISH.Crypto.AESCrypto.Decrypt(row("Name"), m_key)
-            row("Beschreibung") = ISH.Crypto.AESCrypto.Decrypt(row("Beschreibung"), m_key)
+            row("Name") = TORTERIO.Crypto.AESCrypto.Decrypt(row("Name"), m_key)
+            row("Beschreibung") = TORTERIO.Crypto.AESCrypto.Decrypt(row("Beschreibung"), m_key)
         Next
 
         Dim dtView As New DataView(dt, "", "Name", DataViewRowState.CurrentRows)

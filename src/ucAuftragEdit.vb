@@ -56,7 +56,7 @@ Public Class ucAuftragEdit
     ''' </summary>
     Private Sub ucAuftragEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim arrKey() As Byte = PasswordDeriveBytes.DeriveBytes(32, "PASSWORD_PLACEHOLDER", "SALT_PLACEHOLDER")
+            Dim arrKey() As Byte = PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>")
 
             m_Key = Convert.ToBase64String(arrKey)
 

@@ -1,0 +1,96 @@
+Imports System.Configuration
+Imports TORTERIO.Crypto
+Imports TORTERIO.XMLStructure
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Starts the plug-in through the example host and makes test data in the ATB tables.</summary>
+Public Module TestHost
+    Public ReadOnly Property ConnectionString As String
+        Get
+            Dim cfg = ConfigurationManager.OpenExeConfiguration(GetType(Host.Program).Assembly.Location)
+            Return cfg.ConnectionStrings.ConnectionStrings("GarlaRen").ConnectionString
+        End Get
+    End Property
+
+    Public ReadOnly Db As New TORTERIODataSource(ConnectionString)
+    Public ReadOnly Key As String = Convert.ToBase64String(PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>"))
+
+    ''' <summary>Empties the plug-in's tables and the host's layout and reminder tables.</summary>
+    Public Sub Reset()
+        For Each table In {"ATB_Auftragserfassung", "ATB_Projekte", "ATB_Produktkatalog", "ATB_Bearbeiter", "ATB_Bearbeiter_zu_Bearbeiter", "ATB_Bearbeiter_zu_Projekt", "T_LISTENANSICHT", "T_TERMIN"}
+            Db.ExcecuteNonQuery("DELETE FROM " & table)
+        Next
+        For Each form In Application.OpenForms.Cast(Of Form).ToList
+            form.Dispose()
+        Next
+    End Sub
+
+    Public Function AddProject(ByVal name As String, Optional ByVal desc As String = "") As Integer
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Projekte (Name, Beschreibung) VALUES (@n, @d)", Db.GetNewParameter("n", AESCrypto.Encrypt(name, Key)), Db.GetNewParameter("d", AESCrypto.Encrypt(desc, Key)))
+        Return Db.GetValue("SELECT MAX([Auto-id]) FROM ATB_Projekte")
+    End Function
+
+    Public Function AddProduct(ByVal teil As String, ByVal typ As String) As Integer
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Produktkatalog (Teilprodukt, Auftragstyp) VALUES (@t, @a)", Db.GetNewParameter("t", AESCrypto.Encrypt(teil, Key)), Db.GetNewParameter("a", AESCrypto.Encrypt(typ, Key)))
+        Return Db.GetValue("SELECT MAX([Auto-id]) FROM ATB_Produktkatalog")
+    End Function
+
+    Public Sub AddStaff(ByVal ParamArray uids() As Integer)
+        For Each uid In uids
+            Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter (UID, Kurzzeichen) VALUES (@u, 'xxx')", Db.GetNewParameter("u", uid))
+        Next
+    End Sub
+
+    Public Function AddOrder(ByVal uid As Integer, ByVal proj As Integer, ByVal prod As Integer, ByVal nummer As Integer, Optional ByVal erledigt As Integer = 0, _
+                             Optional ByVal client As String = "K101", Optional ByVal datum As Date? = Nothing, Optional ByVal desc As String = "", Optional ByVal flaeche As Decimal = 1) As Integer
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Auftragserfassung ([Projekt-id], Auftragsdatum, Auftragsnummer, Auftraggeber, Bearbeiter, [Produkt-id], Beschreibung, Flaeche, Anzahl, Aufwand, Erledigt) " & _
+                            "VALUES (@p, @d, @n, @c, @u, @k, @b, @f, 1, 2, @e)", Db.GetNewParameter("p", proj), Db.GetNewParameter("d", If(datum, Date.Today)), _
+                            Db.GetNewParameter("n", nummer), Db.GetNewParameter("c", client), Db.GetNewParameter("u", uid), Db.GetNewParameter("k", prod), _
+                            Db.GetNewParameter("b", AESCrypto.Encrypt(desc, Key)), Db.GetNewParameter("f", flaeche), Db.GetNewParameter("e", erledigt))
+        Return Db.GetValue("SELECT MAX([Auto-id]) FROM ATB_Auftragserfassung")
+    End Function
+
+    ''' <summary>Starts the host signed in as uid, as Host.exe does, and returns the plug-in.</summary>
+    Public Function Start(ByVal uid As Integer) As AuftragMain
+        Dim frm = Host.Program.CreateHostForm(ConnectionString, "Reports", uid)
+        frm.Show()
+        Application.DoEvents()
+        Return frm.Controls.OfType(Of AuftragMain).Single
+    End Function
+
+    ''' <summary>The rows the grid shows, as its data rows.</summary>
+    Public Function Rows(ByVal dg As DataGridView) As List(Of DataRow)
+        Return dg.Rows.Cast(Of DataGridViewRow).Select(Function(r) DirectCast(r.DataBoundItem, DataRowView).Row).ToList
+    End Function
+
+    ''' <summary>
+    ''' Answers the next modal dialog or message box: a timer started before the click finds the
+    ''' newest open form and hands it to answer.
+    ''' </summary>
+    Public Function WhenDialog(ByVal answer As Action(Of Form)) As Timer
+        Dim known = Application.OpenForms.Cast(Of Form).ToList
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not known.Contains(f) AndAlso f.Visible)
+                               If dlg Is Nothing Then Return
+                               t.Stop()
+                               answer(dlg)
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Presses the button of a dialog or message box whose text starts with text.</summary>
+    Public Sub Press(ByVal dlg As Form, ByVal text As String)
+        Dim buttons = New List(Of Button)
+        Dim walk As Action(Of Control) = Sub(c)
+                                              If TypeOf c Is Button Then buttons.Add(c)
+                                              For Each child As Control In c.Controls
+                                                  walk(child)
+                                              Next
+                                          End Sub
+        walk(dlg)
+        buttons.First(Function(b) b.Text.Replace("&", "").StartsWith(text)).PerformClick()
+    End Sub
+End Module
