@@ -417,7 +417,8 @@ Public Class AuftragMain
     End Sub
 
     Private Sub dgAuftrag_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgAuftrag.SelectionChanged
-        If Me.dgAuftrag.SelectedRows.Count > 0 Then
+        ' Under Mono a row that is being removed can still be selected, without a bound item.
+        If Me.dgAuftrag.SelectedRows.Count > 0 AndAlso Me.dgAuftrag.SelectedRows.Item(0).DataBoundItem IsNot Nothing Then
             Dim row As DataRow = DirectCast(Me.dgAuftrag.SelectedRows.Item(0).DataBoundItem, DataRowView).Row
             Me.txtBeschreibung.Text = row("Beschreibung").ToString
             ' The selected row is kept in the button Tags. tsbEdit_Click and tsbDelete_Click read

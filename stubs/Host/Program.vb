@@ -21,7 +21,7 @@ Public Module Program
         DRARALIOSecurityProvider.SignIn(ds, uid)
         PlugInManager.ReportsPath = reportsPath
 
-        Dim frm As New Form With {.Text = GarlaRen.AuftragMain.ProvidedName, .Size = New Drawing.Size(1200, 800)}
+        Dim frm As New Form With {.Text = GarlaRen.AuftragMain.ProvidedName, .Size = New Drawing.Size(1280, 900)}
         Dim menu As New MenuStrip()
         menu.Items.Add("Datei")
         Dim plugIn As New GarlaRen.AuftragMain With {.ContainerForm = frm, .ContainerFormMenu = menu, .Dock = DockStyle.Fill}

@@ -53,13 +53,15 @@ Namespace BLL
         End Sub
 
         Public Shared Sub ApplyListenansicht(ByVal ds As TORTERIODataSource, ByVal area As String, ByVal view As String, ByVal uid As Integer, ByVal dg As DataGridView)
-            Dim dt = ds.RunQuery("SELECT Spalte, Eigenschaft, Wert FROM T_LISTENANSICHT WHERE Bereich=@area AND Ansicht=@view AND UID=@uid ORDER BY Eigenschaft DESC, Wert", _
+            Dim dt = ds.RunQuery("SELECT Spalte, Eigenschaft, Wert FROM T_LISTENANSICHT WHERE Bereich=@area AND Ansicht=@view AND UID=@uid", _
                                  ds.GetNewParameter("area", area), ds.GetNewParameter("view", view), ds.GetNewParameter("uid", uid))
-            For Each row As DataRow In dt.Rows
+            ' Widths first; then, in the saved order, each column is moved behind all others. Mono
+            ' renumbers the display indices after each change and takes an index past the last one.
+            For Each row In dt.Rows.Cast(Of DataRow).OrderBy(Function(r) If(r("Eigenschaft") = "Index", CInt(r("Wert")), -1))
                 If Not dg.Columns.Contains(row("Spalte")) Then Continue For
                 Dim col = dg.Columns(row("Spalte"))
                 If row("Eigenschaft") = "Width" Then col.Width = CInt(row("Wert"))
-                If row("Eigenschaft") = "Index" Then col.DisplayIndex = CInt(row("Wert"))
+                If row("Eigenschaft") = "Index" Then col.DisplayIndex = dg.Columns.Count
             Next
         End Sub
     End Class

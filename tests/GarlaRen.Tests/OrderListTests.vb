@@ -23,4 +23,200 @@ Public Class OrderListTests
         Assert.Equal("Anna Albers", sums(0)("name_bearbeiter"))
         Assert.Equal(2, sums(0)("AggCount"))
     End Sub
+
+    Private Function Numbers(ByVal main As AuftragMain) As List(Of Integer)
+        Return Rows(main.dgAuftrag).Select(Function(r) CInt(r("auftragsnummer"))).OrderBy(Function(n) n).ToList
+    End Function
+
+    <Fact>
+    Public Sub J2_MainFilterShowsOwnAssignedAndOpenOrders()
+        AddStaff(1, 2, 3)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001)
+        AddOrder(1, proj, prod, 202600002, erledigt:=100)
+        AddOrder(2, proj, prod, 202600003, erledigt:=50)
+        AddOrder(2, proj, prod, 202600004, erledigt:=100)
+        AddOrder(3, proj, prod, 202600005)
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Bearbeiter (S_UID, D_UID) VALUES (1, 2), (2, -1)")
+
+        Dim main = Start(1)
+        Dim expected = {({1}), ({1, 2}), ({3, 4}), ({3}), ({1, 2, 3, 4}), ({1, 3})}
+        For i = 0 To 5
+            main.tscAuftragFilter.SelectedIndex = i
+            Assert.Equal(expected(i).Select(Function(n) 202600000 + n), Numbers(main))
+        Next
+
+        ' D_UID -1 lets user 2 see the orders of all staff.
+        main = Start(2)
+        main.tscAuftragFilter.SelectedIndex = 2
+        Assert.Equal({202600001, 202600002, 202600005}, Numbers(main))
+    End Sub
+
+    <Fact>
+    Public Sub J3_ColumnFiltersNarrowListAndOtherCombos()
+        AddStaff(1)
+        Dim alpha = AddProject("Alpha"), beta = AddProject("Beta")
+        Dim quoted = AddProduct("Plan'A", "Neuaufnahme"), other = AddProduct("Kartierung", "Pflege")
+        AddOrder(1, alpha, quoted, 202600001)
+        AddOrder(1, beta, other, 202600002, client:="K102")
+        AddOrder(1, beta, quoted, 202600003)
+
+        Dim main = Start(1)
+        main.tscTeilprodukt.ComboBox.SelectedIndex = Texts(main.tscTeilprodukt).IndexOf("Plan'A")
+        Assert.Equal({202600001, 202600003}, Numbers(main))
+        Assert.Equal({"Alle Auftraggeber anzeigen...", "Ernst Eckert"}, Texts(main.tscAuftraggeber))
+        Assert.Equal({"Alle Auftragstypen anzeigen...", "Neuaufnahme"}, Texts(main.tscAuftragstyp))
+
+        main.tscProjekt.ComboBox.SelectedIndex = Texts(main.tscProjekt).IndexOf("Beta")
+        Assert.Equal({202600003}, Numbers(main))
+
+        main.tscTeilprodukt.ComboBox.SelectedIndex = 0
+        Assert.Equal({202600002, 202600003}, Numbers(main))
+        main.tscProjekt.ComboBox.SelectedIndex = 0
+        Assert.Equal({202600001, 202600002, 202600003}, Numbers(main))
+
+        main.tscBearbeiter.ComboBox.SelectedIndex = 1
+        main.tscAuftraggeber.ComboBox.SelectedIndex = Texts(main.tscAuftraggeber).IndexOf("Frieda Fink")
+        Assert.Equal({202600002}, Numbers(main))
+        main.tscAuftragstyp.ComboBox.SelectedIndex = Texts(main.tscAuftragstyp).IndexOf("Pflege")
+        Assert.Equal({202600002}, Numbers(main))
+    End Sub
+
+    <Fact>
+    Public Sub J4_DateRangeKeepsWholeLastDayAndCanBeSwitchedOff()
+        AddStaff(1)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001, datum:=#3/1/2026 8:00:00 AM#)
+        AddOrder(1, proj, prod, 202600002, datum:=#3/10/2026 11:30:00 PM#)
+        AddOrder(1, proj, prod, 202600003, datum:=#3/11/2026 10:00:00 AM#)
+        AddOrder(1, proj, prod, 202600004, datum:=#2/28/2026 11:00:00 PM#)
+        Dim main = Start(1)
+
+        WhenDialog(Sub(dlg)
+                       Dim frm = DirectCast(dlg, FDate)
+                       frm.datVon.Value = #3/1/2026 3:00:00 PM#
+                       frm.datTo.Value = #3/10/2026 9:00:00 AM#
+                       frm.chkEnable.Checked = True
+                       Press(frm, "OK")
+                   End Sub)
+        main.tsbDateRange.PerformClick()
+        Assert.True(main.tsbDateRange.Checked)
+        Assert.Equal({202600001, 202600002}, Numbers(main))
+
+        WhenDialog(Sub(dlg)
+                       DirectCast(dlg, FDate).chkEnable.Checked = False
+                       Press(dlg, "OK")
+                   End Sub)
+        main.tsbDateRange.PerformClick()
+        Assert.Equal({202600001, 202600002, 202600003, 202600004}, Numbers(main))
+    End Sub
+
+    <Fact>
+    Public Sub J5_SumsByStaffAndRollUpsWithSubtotalColours()
+        AddStaff(1, 2)
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Bearbeiter (S_UID, D_UID) VALUES (1, 2)")
+        Dim alpha = AddProject("Alpha"), beta = AddProject("Beta"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, alpha, prod, 202600001, erledigt:=20, flaeche:=1.5D)
+        AddOrder(1, beta, prod, 202600002, erledigt:=40, flaeche:=2D)
+        AddOrder(2, alpha, prod, 202600003, erledigt:=90, flaeche:=4D)
+        Dim main = Start(1)
+        main.tscAuftragFilter.SelectedIndex = 5
+
+        Dim sums = Rows(main.dgSums)
+        Assert.Equal({"Anna Albers", "Bernd Brandt"}, sums.Select(Function(r) CStr(r("name_bearbeiter"))))
+        Assert.Equal({3.5D, 4D}, sums.Select(Function(r) CDec(r("sumFL"))))
+        Assert.Equal({30, 90}, sums.Select(Function(r) CInt(r("sumERG"))))
+
+        main.chkRollUps.Checked = True
+        sums = Rows(main.dgSums)
+        ' Per staff member and project: the order, then its subtotals; each staff total, and the grand total last.
+        Assert.Equal(12, sums.Count)
+        Assert.Equal({1, 1, 1, 1, 1, 1, 2, 1, 1, 1, 1, 3}, sums.Select(Function(r) CInt(r("AggCount"))))
+        Dim colours = Enumerable.Range(0, sums.Count).Select(Function(i)
+                                                                   Dim unused = main.dgSums.Rows(i).Cells(0).FormattedValue
+                                                                   Return main.dgSums.Rows(i).DefaultCellStyle.BackColor
+                                                               End Function).ToList
+        Assert.Equal(Drawing.Color.Silver, colours(1))
+        Assert.Equal(Drawing.Color.LightGreen, colours(6))
+        Assert.Equal(Drawing.Color.LightGreen, colours(11))
+        Assert.Equal(Drawing.Color.Empty, colours(0))
+
+        Raise(main.lnkExpand, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+        Assert.True(main.splList.Panel2Collapsed)
+        Assert.Equal("Summen anzeigen...", main.lnkExpand.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J8_DeleteAsksAndRemovesOnlyOnYes()
+        AddStaff(1)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001)
+        AddOrder(1, proj, prod, 202600002)
+        Dim main = Start(1)
+        SelectRow(main.dgAuftrag, 0)
+
+        WhenDialog(Sub(dlg) Press(dlg, "No"))
+        main.tsbDelete.PerformClick()
+        Assert.Equal(2L, Db.GetValue("SELECT COUNT(*) FROM ATB_Auftragserfassung"))
+
+        WhenDialog(Sub(dlg) Press(dlg, "Yes"))
+        main.tsbDelete.PerformClick()
+        Assert.Equal({202600001}, Numbers(main))
+        Assert.Equal(202600001, Db.GetValue("SELECT Auftragsnummer FROM ATB_Auftragserfassung"))
+    End Sub
+
+    <Fact>
+    Public Sub J9_SelectingAnOrderShowsItsDescription()
+        AddStaff(1)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001, desc:="Erste Beschreibung")
+        AddOrder(1, proj, prod, 202600002, desc:="Zweite Beschreibung")
+        Dim main = Start(1)
+        SelectRow(main.dgAuftrag, 1)
+        Assert.Equal("Erste Beschreibung", main.txtBeschreibung.Text)
+    End Sub
+
+    <Fact>
+    Public Sub J11_SavedLayoutIsAppliedForThatUserOnly()
+        AddStaff(1, 2)
+        Dim main = Start(1)
+        Dim layout = Function(m As AuftragMain) m.dgAuftrag.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Width & "/" & c.DisplayIndex).ToList
+        Dim designed = layout(main)
+        main.colProjName.Width = 222
+        main.colProjName.DisplayIndex = 2
+        Dim saved = layout(main)
+        WhenDialog(Sub(dlg) Press(dlg, "OK"))
+        main.cmdSaveAuftragMngmtAnsicht.PerformClick()
+
+        Assert.Equal(saved, layout(Start(1)))
+        Assert.Equal(designed, layout(Start(2)))
+    End Sub
+
+    <Fact>
+    Public Sub J19_RightsGateButtonsLinkAndEditorIcons()
+        AddStaff(1, 3, 4)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(4, proj, prod, 202600001)
+        AddOrder(3, proj, prod, 202600002)
+
+        Dim main = Start(1)
+        Assert.True({main.tsbNew.Visible, main.tsbEditUsers.Visible, main.tsbEditUser2User.Visible, main.tsbUser2Project.Visible, main.tsepAddOns.Visible}.All(Function(v) v))
+        main.tsbNew.PerformClick()
+        Dim editor = main.panMain.Controls.OfType(Of ucAuftragEdit).Single
+        Assert.True(editor.picEditProjects.Visible AndAlso editor.picTeilprodukt.Visible AndAlso editor.picAuftragstyp.Visible)
+
+        main = Start(3)
+        Assert.False(main.tsbEditUsers.Visible Or main.tsbEditUser2User.Visible Or main.tsbUser2Project.Visible Or main.tsepAddOns.Visible)
+        main.tsbNew.PerformClick()
+        editor = main.panMain.Controls.OfType(Of ucAuftragEdit).Single
+        Assert.True(editor.picEditProjects.Visible)
+        Assert.False(editor.picTeilprodukt.Visible Or editor.picAuftragstyp.Visible)
+
+        main = Start(4)
+        Assert.False(main.tsbNew.Enabled)
+        SelectRow(main.dgAuftrag, 0)
+        Assert.False(main.tsbEdit.Enabled Or main.tsbDelete.Enabled)
+        Raise(main.dgAuftrag, "OnCellContentClick", New DataGridViewCellEventArgs(main.colAuftragsnummer.Index, 0))
+        Assert.Empty(main.panMain.Controls.OfType(Of ucAuftragEdit))
+    End Sub
 End Class

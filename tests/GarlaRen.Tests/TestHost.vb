@@ -94,3 +94,23 @@ Public Module TestHost
         buttons.First(Function(b) b.Text.Replace("&", "").StartsWith(text)).PerformClick()
     End Sub
 End Module
+
+Public Module UiHelpers
+    ''' <summary>Selects a grid row as a click would.</summary>
+    Public Sub SelectRow(ByVal dg As DataGridView, ByVal index As Integer)
+        dg.ClearSelection()
+        dg.CurrentCell = dg.Rows(index).Cells(1)
+        dg.Rows(index).Selected = True
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's click does, through its protected On... method.</summary>
+    Public Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
+        ctl.GetType.GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(ctl, {e})
+        Application.DoEvents()
+    End Sub
+
+    Public Function Texts(ByVal cmb As ToolStripComboBox) As List(Of String)
+        Return Enumerable.Range(0, cmb.ComboBox.Items.Count).Select(Function(i) cmb.ComboBox.GetItemText(cmb.ComboBox.Items(i))).ToList
+    End Function
+End Module
