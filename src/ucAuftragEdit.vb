@@ -432,8 +432,10 @@ Public Class ucAuftragEdit
                 InsertOrUpdateError = Not Me.InsertContent
                 ' For a new order, the Id and number for the reminder are read back after the
                 ' insert.
-                Id = m_ds.GetValue("select max([auto-id]) as maxid from atb_auftragserfassung")
-                Auftragsnummer = m_ds.GetValue("select auftragsnummer from atb_auftragserfassung where [auto-id]=" & Id)
+                If Not InsertOrUpdateError Then
+                    Id = m_ds.GetValue("select max([auto-id]) as maxid from atb_auftragserfassung")
+                    Auftragsnummer = m_ds.GetValue("select auftragsnummer from atb_auftragserfassung where [auto-id]=" & Id)
+                End If
             End If
 
             ' The reminder is only registered, and EndEdit only raised, after the row was written.
