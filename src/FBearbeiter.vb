@@ -45,9 +45,10 @@ Public Class FBearbeiter
             With dr
                 Dim lvi As ListViewItem
                 lvi = lstUser.Items.Add(.Item("ID"))
-                ' Setting the item's Name also names its first subitem (the ID), which
-                ' cmdDelte_Click looks up by "UID".
+                ' The first subitem (the ID) is named too, since cmdDelte_Click looks it up by
+                ' "UID" and Mono does not name it with the item.
                 lvi.Name = "UID"
+                lvi.SubItems(0).Name = "UID"
                 lvi.SubItems.Add(.Item("PNR")).Name = "PNR"
                 lvi.SubItems.Add(.Item("Name")).Name = "NAME"
                 lvi.SubItems.Add(.Item("eMail")).Name = "MAIL"

@@ -13,6 +13,7 @@ Public Module TestHost
         End Get
     End Property
 
+    Private ReadOnly s_Timers As New List(Of Timer)
     Public ReadOnly Db As New TORTERIODataSource(ConnectionString)
     Public ReadOnly Key As String = Convert.ToBase64String(PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>"))
 
@@ -20,6 +21,9 @@ Public Module TestHost
     Public Sub Reset()
         For Each table In {"ATB_Auftragserfassung", "ATB_Projekte", "ATB_Produktkatalog", "ATB_Bearbeiter", "ATB_Bearbeiter_zu_Bearbeiter", "ATB_Bearbeiter_zu_Projekt", "T_LISTENANSICHT", "T_TERMIN"}
             Db.ExcecuteNonQuery("DELETE FROM " & table)
+        Next
+        For Each t In s_Timers
+            t.Stop()
         Next
         For Each form In Application.OpenForms.Cast(Of Form).ToList
             form.Dispose()
@@ -71,6 +75,7 @@ Public Module TestHost
     Public Function WhenDialog(ByVal answer As Action(Of Form)) As Timer
         Dim known = Application.OpenForms.Cast(Of Form).ToList
         Dim t As New Timer With {.Interval = 200}
+        s_Timers.Add(t)
         AddHandler t.Tick, Sub()
                                Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not known.Contains(f) AndAlso f.Visible)
                                If dlg Is Nothing Then Return
@@ -79,6 +84,48 @@ Public Module TestHost
                            End Sub
         t.Start()
         Return t
+    End Function
+
+    ''' <summary>
+    ''' Runs open, which shows a modal dialog, and work on that dialog while it is open; then closes
+    ''' it. A failure inside work is thrown once the dialog is closed.
+    ''' </summary>
+    Public Sub InDialog(ByVal open As Action, ByVal work As Action(Of Form))
+        Dim failure As Exception = Nothing
+        WhenDialog(Sub(dlg)
+                       Try
+                           work(dlg)
+                       Catch ex As Exception
+                           failure = ex
+                       End Try
+                       If Not dlg.IsDisposed Then dlg.Close()
+                   End Sub)
+        open()
+        If failure IsNot Nothing Then Throw New Exception("in dialog", failure)
+    End Sub
+
+    ''' <summary>Runs click and returns the texts of the message box it shows, pressing its button.</summary>
+    Public Function Message(ByVal click As Action, ByVal button As String) As String
+        Dim text As String = Nothing
+        WhenDialog(Sub(dlg)
+                       Dim all As New List(Of String)
+                       Dim walk As Action(Of Control) = Sub(c)
+                                                             all.Add(c.Text)
+                                                             For Each child As Control In c.Controls
+                                                                 walk(child)
+                                                             Next
+                                                         End Sub
+                       walk(dlg)
+                       ' Mono's message box paints its text from a field of its own.
+                       For Each field In dlg.GetType.GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String))
+                           all.Add(CStr(field.GetValue(dlg)))
+                       Next
+                       text = String.Join(" ", all)
+                       Press(dlg, button)
+                   End Sub)
+        click()
+        Application.DoEvents()
+        Return text
     End Function
 
     ''' <summary>Presses the button of a dialog or message box whose text starts with text.</summary>

@@ -1,0 +1,226 @@
+Imports TORTERIO.Crypto
+
+Public Class MasterDataTests
+    Public Sub New()
+        TestHost.Reset()
+    End Sub
+
+    Private Shared Function ListTexts(ByVal lst As ListView) As List(Of String)
+        Return lst.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))).ToList
+    End Function
+
+    Private Shared Function Items(ByVal ctl As ListControl) As List(Of String)
+        Dim list As IList = If(TypeOf ctl Is ComboBox, CType(DirectCast(ctl, ComboBox).Items, IList), DirectCast(ctl, ListBox).Items)
+        Return list.Cast(Of Object).Select(Function(o) ctl.GetItemText(o)).ToList
+    End Function
+
+    Private Shared Function Decrypted(ByVal sql As String) As List(Of String)
+        Return Db.RunQuery(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) AESCrypto.Decrypt(v, Key)))).OrderBy(Function(t) t).ToList
+    End Function
+
+    Private Shared Sub OpenEditorIcon(ByVal main As AuftragMain, ByVal icon As String, ByVal work As Action(Of Form))
+        main.tsbNew.PerformClick()
+        Application.DoEvents()
+        Dim ed = main.panMain.Controls.OfType(Of ucAuftragEdit).Single
+        InDialog(Sub() Raise(If(icon = "projects", ed.picEditProjects, ed.picTeilprodukt), "OnClick", EventArgs.Empty), work)
+    End Sub
+
+    <Fact>
+    Public Sub J14_StaffAddAndDelete()
+        AddStaff(1)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001)
+        Dim main = Start(1)
+        InDialog(Sub() main.tsbEditUsers.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter)
+                     Assert.Equal({"Bitte wählen...", "Bernd Brandt", "Clara Conrad", "Dieter Dahl"}, Items(frm.cmbUsers))
+                     Assert.Equal({"1|P001|Anna Albers|anna.albers@example.org"}, ListTexts(frm.lstUser))
+
+                     Assert.Contains("Bitte wählen Sie zuerst einen Bearbeiter aus!", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
+                     frm.cmbUsers.SelectedValue = 2
+                     frm.cmdAdd.PerformClick()
+                     Assert.Equal({"Bitte wählen...", "Clara Conrad", "Dieter Dahl"}, Items(frm.cmbUsers))
+                     Assert.Equal(2, frm.lstUser.Items.Count)
+
+                     frm.lstUser.Items(0).Selected = True
+                     Assert.Contains("Bearbeiter kann nicht gelöscht werden", Message(Sub() frm.cmdDelte.PerformClick(), "OK"))
+                     frm.lstUser.Items(1).Selected = True
+                     Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelte.PerformClick(), "Yes"))
+                     Assert.Equal({"1|P001|Anna Albers|anna.albers@example.org"}, ListTexts(frm.lstUser))
+                     Assert.Contains("Bernd Brandt", Items(frm.cmbUsers))
+                 End Sub)
+        Assert.Equal({1}, Db.RunQuery("SELECT UID FROM ATB_Bearbeiter").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+    End Sub
+
+    <Fact>
+    Public Sub J15_StaffToStaffAssignments()
+        AddStaff(1, 2, 3)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(2, proj, prod, 202600002)
+        AddOrder(3, proj, prod, 202600003)
+        Dim main = Start(1)
+        InDialog(Sub() main.tsbEditUser2User.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter2Bearb)
+                     frm.cmbBearbSrc.SelectedValue = 1
+                     Assert.Equal({"Alle Bearbeiter", "Bernd Brandt", "Clara Conrad"}, Items(frm.cmbBearbDest))
+                     frm.cmbBearbDest.SelectedValue = 2
+                     frm.cmbZuw.PerformClick()
+                     Assert.Equal({"Bernd Brandt"}, Items(frm.lstBearb))
+                     Assert.Equal({"Alle Bearbeiter", "Clara Conrad"}, Items(frm.cmbBearbDest))
+                 End Sub)
+        main.tscAuftragFilter.SelectedIndex = 2
+        Assert.Equal({202600002}, Rows(main.dgAuftrag).Select(Function(r) CInt(r("auftragsnummer"))))
+
+        InDialog(Sub() main.tsbEditUser2User.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter2Bearb)
+                     frm.cmbBearbSrc.SelectedValue = 1
+                     frm.cmbBearbDest.SelectedValue = -1
+                     frm.cmbZuw.PerformClick()
+                     Assert.Equal({"Clara Conrad"}, Items(frm.cmbBearbDest))
+                     Assert.Equal({"Alle Bearbeiter", "Bernd Brandt"}, Items(frm.lstBearb))
+                     frm.lstBearb.SelectedValue = 2
+                     frm.cmbDelete.PerformClick()
+                     Assert.Equal({"Alle Bearbeiter"}, Items(frm.lstBearb))
+                 End Sub)
+        main.tscAuftragFilter.SelectedIndex = 4
+        main.tscAuftragFilter.SelectedIndex = 2
+        Assert.Equal({202600002, 202600003}, Rows(main.dgAuftrag).Select(Function(r) CInt(r("auftragsnummer"))).OrderBy(Function(n) n))
+    End Sub
+
+    <Fact>
+    Public Sub J16_StaffToProjectIncludesAndExcludes()
+        AddStaff(1)
+        Dim beta = AddProject("Beta"), alpha = AddProject("Alpha"), gamma = AddProject("Gamma")
+        Dim main = Start(1)
+        InDialog(Sub() main.tsbUser2Project.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter2Projekt)
+                     frm.cmbBear.SelectedValue = 1
+                     Assert.Equal({"Alpha", "Beta", "Gamma"}, Items(frm.cmbProjekt))
+                     frm.cmbProjekt.SelectedValue = beta
+                     frm.cmbZuw.PerformClick()
+                     frm.cmbProjekt.SelectedValue = gamma
+                     frm.cmbZuw.PerformClick()
+                     Assert.Equal({"Alpha"}, Items(frm.cmbProjekt))
+                     Assert.Equal({"Beta (Aufgenommen)", "Gamma (Aufgenommen)"}, Items(frm.lstProjekt))
+
+                     frm.lstProjekt.SelectedValue = gamma
+                     Raise(frm.lstProjekt, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
+                     Assert.Equal({"Beta (Aufgenommen)", "Gamma (Nicht aufgenommen)"}, Items(frm.lstProjekt))
+                 End Sub)
+        Assert.Equal(False, Db.GetValue("SELECT Aufnehmen FROM ATB_Bearbeiter_zu_Projekt WHERE [Projekt-id]=@p", Db.GetNewParameter("p", gamma)))
+
+        ' The editor lists the included projects only, without the excluded one.
+        OpenEditorIcon(main, "projects", Sub(dlg) Return)
+        Dim ed = main.panMain.Controls.OfType(Of ucAuftragEdit).Single
+        Assert.Equal({"Bitte wählen...", "Beta"}, Items(ed.cmbProjekt))
+
+        InDialog(Sub() main.tsbUser2Project.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter2Projekt)
+                     frm.cmbBear.SelectedValue = 1
+                     frm.lstProjekt.SelectedValue = beta
+                     frm.cmbDelete.PerformClick()
+                     Assert.Equal({"Gamma (Nicht aufgenommen)"}, Items(frm.lstProjekt))
+                 End Sub)
+        Assert.Equal(1L, Db.GetValue("SELECT COUNT(*) FROM ATB_Bearbeiter_zu_Projekt"))
+    End Sub
+
+    <Fact>
+    Public Sub J17_ProjectsAddDeleteEditAndMerge()
+        AddStaff(1)
+        Dim prod = AddProduct("Kartierung", "Neuaufnahme")
+        Dim used = AddProject("Benutzt"), other = AddProject("Zweit")
+        Dim ordered = AddOrder(1, used, prod, 202600001)
+        Dim main = Start(1)
+        OpenEditorIcon(main, "projects",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FProjekte)
+                frm.cmbProjects.Text = "Neubau"
+                frm.txtDesc.Text = "Beschreibung eins"
+                Assert.Contains("erfoldreich angelegt", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
+                frm.cmbProjects.Text = "NEUBAU"
+                Assert.Contains("exsistiert bereits", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
+                frm.cmbProjects.Text = ""
+                Assert.Contains("muß bitte ausfüllt werden", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
+                Assert.Equal({"Benutzt", "Neubau", "Zweit"}, ListTexts(frm.lstUser))
+
+                frm.lstUser.Items(0).Selected = True
+                Assert.Contains("noch Aufträge zugewiesen", Message(Sub() frm.cmdDelte.PerformClick(), "OK"))
+
+                frm.lstUser.Items(1).Selected = True
+                Assert.Equal("Beschreibung eins", frm.txtDesc.Text)
+
+                ' Merge "Benutzt" into "Zweit"; a cancelled merge first clears the marks.
+                frm.lstUser.Items(2).Selected = True
+                frm.mnuDestProj.PerformClick()
+                frm.lstUser.Items(0).Selected = True
+                frm.mnuSrcProjects.PerformClick()
+                Assert.Equal(Drawing.Color.LightCoral, frm.lstUser.Items(0).BackColor)
+                frm.mnuCancelUnion.PerformClick()
+                Assert.Equal(Drawing.Color.White, frm.lstUser.Items(0).BackColor)
+                Assert.False(frm.mnuProjektUnion.Enabled)
+                frm.lstUser.Items(2).Selected = True
+                frm.mnuDestProj.PerformClick()
+                frm.lstUser.Items(0).Selected = True
+                frm.mnuSrcProjects.PerformClick()
+                frm.mnuProjektUnion.PerformClick()
+                Assert.Equal({"Neubau", "Zweit"}, ListTexts(frm.lstUser))
+
+                frm.lstUser.Items(0).Selected = True
+                Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelte.PerformClick(), "Yes"))
+
+            End Sub)
+        Assert.Equal({"Zweit|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
+        Assert.Equal(other, Db.GetValue("SELECT [Projekt-id] FROM ATB_Auftragserfassung"))
+    End Sub
+
+    <Fact>
+    Public Sub J17_EditedDescriptionIsStored()
+        AddStaff(1)
+        AddProject("Alpha", "alt")
+        Dim main = Start(1)
+        OpenEditorIcon(main, "projects",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FProjekte)
+                frm.lstUser.Items(0).Selected = True
+                WhenDialog(Sub(edit)
+                               DirectCast(edit, FTextEdit).txtEdit.Text = "neu"
+                               Press(edit, "OK")
+                           End Sub)
+                frm.cmdEditText.PerformClick()
+            End Sub)
+        Assert.Equal({"Alpha|neu"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
+    End Sub
+
+    <Fact>
+    Public Sub J18_ProductCatalogueAddAndDelete()
+        AddStaff(1)
+        Dim used = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, AddProject("Alpha"), used, 202600001)
+        Dim main = Start(1)
+        OpenEditorIcon(main, "products",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FTeilprodukt)
+                frm.cmbTeilprodukt.Text = "Kartierung"
+                frm.cmbAuftragstyp.Text = "Pflege"
+                frm.cmdCreate.PerformClick()
+                Assert.Equal({"Kartierung|Neuaufnahme", "Kartierung|Pflege"}, ListTexts(frm.lstItems))
+                frm.cmbTeilprodukt.Text = "Kartierung"
+                frm.cmbAuftragstyp.Text = "Pflege"
+                Assert.Contains("bereits ein Produkt", Message(Sub() frm.cmdCreate.PerformClick(), "OK"))
+                frm.cmbAuftragstyp.Text = " "
+                Assert.Contains("vollständig aus", Message(Sub() frm.cmdCreate.PerformClick(), "OK"))
+
+                frm.lstItems.Items(0).Selected = True
+                Assert.Contains("wird noch verwendet", Message(Sub() frm.cmdDelete.PerformClick(), "OK"))
+                frm.lstItems.Items(1).Selected = True
+                frm.cmdDelete.PerformClick()
+                Assert.Equal({"Kartierung|Neuaufnahme"}, ListTexts(frm.lstItems))
+            End Sub)
+        Assert.Equal({"Kartierung|Neuaufnahme"}, Decrypted("SELECT Teilprodukt, Auftragstyp FROM ATB_Produktkatalog"))
+    End Sub
+End Class
