@@ -42,6 +42,11 @@ Public Class ReportTests
         Dim width = Screen.FromHandle(windows(0).Handle).WorkingArea.Width
         Assert.Equal({0, width \ 2}, windows.Select(Function(w) w.Left).OrderBy(Function(x) x))
         Assert.True(windows.All(Function(w) w.Width = width \ 2))
+        Click(windows(0), "Minimieren")
+        Assert.True(Eventually(Function() windows.All(Function(w) w.WindowState = FormWindowState.Minimized)))
+        Click(windows(0), "Wiederherstellen")
+        Assert.True(Eventually(Function() windows.All(Function(w) w.WindowState = FormWindowState.Normal)))
+
         windows(0).Close()
         Click(windows(1), "Anordnen")
         Assert.Equal(width, windows(1).Width)

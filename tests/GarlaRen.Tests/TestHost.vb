@@ -143,6 +143,16 @@ Public Module TestHost
 End Module
 
 Public Module UiHelpers
+    ''' <summary>Waits up to two seconds for the window manager to make condition true.</summary>
+    Public Function Eventually(ByVal condition As Func(Of Boolean)) As Boolean
+        For i = 1 To 40
+            If condition() Then Return True
+            Threading.Thread.Sleep(50)
+            Application.DoEvents()
+        Next
+        Return condition()
+    End Function
+
     ''' <summary>Selects a grid row as a click would.</summary>
     Public Sub SelectRow(ByVal dg As DataGridView, ByVal index As Integer)
         dg.ClearSelection()
