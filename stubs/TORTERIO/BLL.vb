@@ -46,10 +46,11 @@ Namespace BLL
     ''' <summary>Column layouts of a list, per area, view and user, in the host table T_LISTENANSICHT.</summary>
     Public Class FMWPFLayer
         Public Shared Sub SaveListenansicht(ByVal ds As TORTERIODataSource, ByVal area As String, ByVal view As String, ByVal uid As Integer, ByVal column As String, ByVal name As String, ByVal value As Object)
-            Dim keys = {ds.GetNewParameter("area", area), ds.GetNewParameter("view", view), ds.GetNewParameter("uid", uid), ds.GetNewParameter("col", column), ds.GetNewParameter("name", name)}
-            ds.ExcecuteNonQuery("DELETE FROM T_LISTENANSICHT WHERE Bereich=@area AND Ansicht=@view AND UID=@uid AND Spalte=@col AND Eigenschaft=@name", keys)
-            ds.ExcecuteNonQuery("INSERT INTO T_LISTENANSICHT (Bereich, Ansicht, UID, Spalte, Eigenschaft, Wert) VALUES (@area, @view, @uid, @col, @name, @value)", _
-                                ds.GetNewParameter("area", area), ds.GetNewParameter("view", view), ds.GetNewParameter("uid", uid), ds.GetNewParameter("col", column), ds.GetNewParameter("name", name), ds.GetNewParameter("value", CStr(value)))
+            ' The data source detaches the parameters after each statement, so the insert reuses the keys.
+            Dim params As New List(Of DbParameter) From {ds.GetNewParameter("area", area), ds.GetNewParameter("view", view), ds.GetNewParameter("uid", uid), ds.GetNewParameter("col", column), ds.GetNewParameter("name", name)}
+            ds.ExcecuteNonQuery("DELETE FROM T_LISTENANSICHT WHERE Bereich=@area AND Ansicht=@view AND UID=@uid AND Spalte=@col AND Eigenschaft=@name", params.ToArray)
+            params.Add(ds.GetNewParameter("value", CStr(value)))
+            ds.ExcecuteNonQuery("INSERT INTO T_LISTENANSICHT (Bereich, Ansicht, UID, Spalte, Eigenschaft, Wert) VALUES (@area, @view, @uid, @col, @name, @value)", params.ToArray)
         End Sub
 
         Public Shared Sub ApplyListenansicht(ByVal ds As TORTERIODataSource, ByVal area As String, ByVal view As String, ByVal uid As Integer, ByVal dg As DataGridView)
@@ -88,8 +89,8 @@ Namespace BLL
 
         ''' <summary>Stores the reminder as given, replacing the one stored for the same object.</summary>
         Public Shared Sub HandleTerminEvent(ByVal ds As TORTERIODataSource, ByVal termin As PM.Parameters.Termin, ByVal uid As Integer)
-            ds.ExcecuteNonQuery("DELETE FROM T_TERMIN WHERE " & TerminKey, KeyParams(ds, termin.Bereich, termin.Subbereich, termin.ObjektId, termin.Schluessel).ToArray)
             Dim params = KeyParams(ds, termin.Bereich, termin.Subbereich, termin.ObjektId, termin.Schluessel)
+            ds.ExcecuteNonQuery("DELETE FROM T_TERMIN WHERE " & TerminKey, params.ToArray)
             params.Add(ds.GetNewParameter("name", termin.Name))
             params.Add(ds.GetNewParameter("betreff", termin.Beschreibung))
             params.Add(ds.GetNewParameter("mail", termin.Email1))
