@@ -715,6 +715,9 @@ Public Class AuftragMain
         If Me.splList.Panel2Collapsed Then
             Me.lnkExpand.Text = "Summen ausblenden..."
             Me.splList.Panel2Collapsed = False
+            ' Mono moves only visible controls with their anchors, so the hidden checkbox kept its
+            ' designer place while the panel grew; it is put back left of the save button.
+            Me.chkRollUps.Location = New Point(Me.cmdSaveAuftragMngmtAnsicht.Left - Me.chkRollUps.Width - 3, Me.cmdSaveAuftragMngmtAnsicht.Bottom - Me.chkRollUps.Height)
             Me.chkRollUps.Visible = True
             Me.UpdateSum(Nothing)
         Else

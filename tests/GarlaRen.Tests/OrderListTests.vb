@@ -111,6 +111,14 @@ Public Class OrderListTests
         Assert.Equal({202600001, 202600002, 202600003, 202600004}, Numbers(main))
     End Sub
 
+    ''' <summary>Clicks the roll-up checkbox where the list panel shows it, beside the save button; fails when it can't be seen.</summary>
+    Private Shared Sub ClickRollUps(ByVal main As AuftragMain)
+        Dim chk = main.chkRollUps, save = main.cmdSaveAuftragMngmtAnsicht
+        Assert.True(chk.Visible AndAlso main.splList.Panel1.ClientRectangle.Contains(chk.Bounds), "not on screen: " & chk.Bounds.ToString)
+        Assert.True(chk.Right <= save.Left AndAlso chk.Bottom = save.Bottom, "not beside the save button: " & chk.Bounds.ToString)
+        Raise(main.splList.Panel1.GetChildAtPoint(New Drawing.Point(chk.Left + chk.Width \ 2, chk.Top + chk.Height \ 2)), "OnClick", EventArgs.Empty)
+    End Sub
+
     <Fact>
     Public Sub J5_SumsByStaffAndRollUpsWithSubtotalColours()
         AddStaff(1, 2)
@@ -127,7 +135,7 @@ Public Class OrderListTests
         Assert.Equal({3.5D, 4D}, sums.Select(Function(r) CDec(r("sumFL"))))
         Assert.Equal({30, 90}, sums.Select(Function(r) CInt(r("sumERG"))))
 
-        main.chkRollUps.Checked = True
+        ClickRollUps(main)
         sums = Rows(main.dgSums)
         ' Per staff member and project: the order, then its subtotals; each staff total, and the grand total last.
         Assert.Equal(12, sums.Count)
@@ -141,9 +149,16 @@ Public Class OrderListTests
         Assert.Equal(Drawing.Color.LightGreen, colours(11))
         Assert.Equal(Drawing.Color.Empty, colours(0))
 
+        ClickRollUps(main)
+        Assert.Equal(2, main.dgSums.Rows.Count)
+
         Raise(main.lnkExpand, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
         Assert.True(main.splList.Panel2Collapsed)
+        Assert.False(main.chkRollUps.Visible)
         Assert.Equal("Summen anzeigen...", main.lnkExpand.Text)
+        Raise(main.lnkExpand, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+        ClickRollUps(main)
+        Assert.Equal(12, main.dgSums.Rows.Count)
     End Sub
 
     <Fact>
