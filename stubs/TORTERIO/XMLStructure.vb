@@ -1,5 +1,6 @@
 ' Stand-in for the host's project and data source layer, over MariaDB through MySqlConnector.
 Imports System.Data.Common
+Imports System.Text.RegularExpressions
 Imports MySqlConnector
 
 Namespace XMLStructure
@@ -37,6 +38,9 @@ Namespace XMLStructure
 
         Private Function NewCommand(ByVal sql As String, ByVal params() As DbParameter) As MySqlCommand
             If m_Connection.State <> ConnectionState.Open Then m_Connection.Open()
+            ' SQL Server joins strings with +, which MariaDB computes as a number; in MSSQL mode it joins
+            ' them with || (PIPES_AS_CONCAT). A + outside the literals and beside one becomes ||.
+            sql = Regex.Replace(sql, "'(?:[^']|'')*'|(?<='\s*)\+|\+(?=\s*')", Function(m) If(m.Value = "+", "||", m.Value))
             Dim cmd As New MySqlCommand(sql, m_Connection)
             If params IsNot Nothing Then cmd.Parameters.AddRange(params)
             Return cmd

@@ -179,6 +179,26 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub J17_AddsProjectFromConstructionProjectOnce()
+        AddStaff(1)
+        Dim main = Start(1)
+        OpenEditorIcon(main, "projects",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FProjekte)
+                Assert.Equal({"Bitte wählen...", "1001 Neubau Rathaus", "1002 Sanierung Schule"}, Items(frm.cmbBaupProjekte))
+                Assert.False(frm.cmdAddBaup.Enabled)
+                frm.cmbBaupProjekte.SelectedIndex = 2
+                Assert.True(frm.cmdAddBaup.Enabled)
+                Assert.Contains("erfoldreich angelegt", Message(Sub() frm.cmdAddBaup.PerformClick(), "OK"))
+                Assert.Contains("exsistiert bereits", Message(Sub() frm.cmdAddBaup.PerformClick(), "OK"))
+                Assert.Equal({"Sanierung Schule (1002)"}, ListTexts(frm.lstUser))
+                Assert.Equal({"Bitte einen Namen eingeben", "Sanierung Schule (1002)"}, Items(frm.cmbProjects))
+            End Sub)
+        Assert.Equal({"Sanierung Schule (1002)|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
+        Assert.Equal({"Bitte wählen...", "Sanierung Schule (1002)"}, Items(main.panMain.Controls.OfType(Of ucAuftragEdit).Single.cmbProjekt))
+    End Sub
+
+    <Fact>
     Public Sub J17_EditedDescriptionIsStored()
         AddStaff(1)
         AddProject("Alpha", "alt")
