@@ -151,8 +151,10 @@ Public Class FBearbeiter2Projekt
             End If
             m_ds.ExcecuteNonQuery("UPDATE ATB_Bearbeiter_zu_Projekt Set Aufnehmen=" & bAuf & " WHERE UID=" & Me.cmbBear.SelectedValue & " AND [Projekt-Id]=" & Me.lstProjekt.SelectedValue)
             ' The in-memory row is changed only after the UPDATE returns, so NameAuf refreshes
-            ' without a requery. If the UPDATE throws, the row stays as it was.
+            ' without a requery. If the UPDATE throws, the row stays as it was. Mono does not
+            ' repaint the list for the changed row, so it is repainted here.
             row("Aufnehmen") = bAuf
+            Me.lstProjekt.Invalidate()
         Catch ex As Exception
         End Try
     End Sub

@@ -108,8 +108,10 @@ Public Class MasterDataTests
                      Assert.Equal({"Beta (Aufgenommen)", "Gamma (Aufgenommen)"}, Items(frm.lstProjekt))
 
                      frm.lstProjekt.SelectedValue = gamma
+                     Assert.True(ShowsCurrentState(frm.lstProjekt))
                      Raise(frm.lstProjekt, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))
                      Assert.Equal({"Beta (Aufgenommen)", "Gamma (Nicht aufgenommen)"}, Items(frm.lstProjekt))
+                     Assert.True(ShowsCurrentState(frm.lstProjekt), "the list still shows the old text")
                  End Sub)
         Assert.Equal(False, Db.GetValue("SELECT Aufnehmen FROM ATB_Bearbeiter_zu_Projekt WHERE [Projekt-id]=@p", Db.GetNewParameter("p", gamma)))
 

@@ -167,6 +167,23 @@ Public Module UiHelpers
         Application.DoEvents()
     End Sub
 
+    ''' <summary>True when the screen shows the control as a new paint of it does, once waiting paints are done.</summary>
+    Public Function ShowsCurrentState(ByVal ctl As Control) As Boolean
+        Application.DoEvents()
+        Dim shown = OnScreen(ctl)
+        ctl.Refresh()
+        Return shown.SequenceEqual(OnScreen(ctl))
+    End Function
+
+    Private Function OnScreen(ByVal ctl As Control) As Byte()
+        Dim r = ctl.RectangleToScreen(ctl.ClientRectangle)
+        Using bmp As New Drawing.Bitmap(r.Width, r.Height), g = Drawing.Graphics.FromImage(bmp), stream As New IO.MemoryStream
+            g.CopyFromScreen(r.Location, Drawing.Point.Empty, r.Size)
+            bmp.Save(stream, Drawing.Imaging.ImageFormat.Bmp)
+            Return stream.ToArray
+        End Using
+    End Function
+
     Public Function Texts(ByVal cmb As ToolStripComboBox) As List(Of String)
         Return Enumerable.Range(0, cmb.ComboBox.Items.Count).Select(Function(i) cmb.ComboBox.GetItemText(cmb.ComboBox.Items(i))).ToList
     End Function
