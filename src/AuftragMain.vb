@@ -66,7 +66,7 @@ Public Class AuftragMain
 
             ' The saved column widths and order are applied before any data is bound.
             ' cmdSaveAuftragMngmtAnsicht_Click stores them under the same keys.
-            BLL.FMWPFLayer.ApplyListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, Me.dgAuftrag)
+            BLL.FMWPFLayer.ApplyListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, Me.dgAuftrag)
 
             Me.m_FilterCmbs.Add(Me.tscBearbeiter.ComboBox)
             Me.m_FilterCmbs.Add(Me.tscProjekt.ComboBox)
@@ -86,7 +86,7 @@ Public Class AuftragMain
             Me.lnkExpand_LinkClicked(Me, Nothing)
 
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(AuftragMain), "Fehler beim Laden des Auftragsmanagements " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -127,7 +127,7 @@ Public Class AuftragMain
             Me.SaveRestoreDataGridPos(Me.dgAuftrag, True)
 
             Me.m_Auftragstable = FMAuftragserfassung.GetAuftraegeFromCurrentUser(m_datasource, Me.m_UID)
-            If Me.m_Auftragstable IsNot Nothing AndAlso Me.m_Auftragstable.Rows.Count > 0 Then
+            If Me.m_Auftragstable IsNot Nothing Then
 
                 Me.m_Auftragstable.Columns.Add("comb_auftraggeber", GetType(String), "name_auftraggeber + ' (' + auftraggeber + ')'")
                 ' SUBSTRING in a DataColumn expression is 1-based, and adding '' turns the number
@@ -169,9 +169,13 @@ Public Class AuftragMain
 
 
         Catch ex As Exception
-            ' After a failed load, m_Auftragstable is Nothing, while the grid keeps its previous
-            ' DataSource.
+            ' After a failed load, m_Auftragstable is Nothing, so the grid, the sums and the filter
+            ' combos are emptied too.
             Me.m_Auftragstable = Nothing
+            Me.dgAuftrag.DataSource = Nothing
+            Me.dgSums.DataSource = Nothing
+            Me.FillDistinctSortCombos(Nothing, Nothing)
+            LogHandler.ShowError(GetType(AuftragMain), "Fehler beim Laden der Aufträge " & vbNewLine & ex.Message, ex)
         End Try
     End Sub
 
@@ -461,6 +465,7 @@ Public Class AuftragMain
         If ctl.Result = DialogResult.OK Then
             Me.FillList()
         End If
+        ctl.Dispose()
         sender = Nothing
         Me.panAuftrag.Visible = True
     End Sub
@@ -505,7 +510,7 @@ Public Class AuftragMain
             Me.tsbDateRange.Checked = frm.chkEnable.Checked
             Me.FillList()
         End If
-
+        frm.Dispose()
     End Sub
 
     Private Function GetCurrentIds() As String
@@ -568,7 +573,7 @@ Public Class AuftragMain
                 MsgBox("Keine Aufträge in der aktuellen Auswahl vorhanden!", MsgBoxStyle.Information, "Auftragsmanagement...")
             End If
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(AuftragMain), "Fehler beim Öffnen der Berichte " & vbNewLine & ex.Message, ex)
         End Try
 
     End Sub
@@ -621,13 +626,13 @@ Public Class AuftragMain
         Dim itemWidth, currentLeft As Integer
         workingArea = scrn.WorkingArea
         ' Each report window gets an equal share of the screen width, placed side by side from the
-        ' left. For example, a working area 1920 wide with three windows gives 640 each, at 0, 640
-        ' and 1280.
+        ' working area's left edge. For example, a working area 1920 wide with three windows gives
+        ' 640 each, at 0, 640 and 1280 from that edge.
         itemWidth = CInt(workingArea.Width / m_ReportWindows.Count)
         currentLeft = 0
         For Each myF As Form In m_ReportWindows.Values
             myF.WindowState = FormWindowState.Normal
-            myF.Location = New Point(itemWidth * currentLeft, 0)
+            myF.Location = New Point(workingArea.Left + itemWidth * currentLeft, workingArea.Top)
             myF.Size = New Size(itemWidth, scrn.WorkingArea.Height)
             currentLeft += 1
 
@@ -757,6 +762,7 @@ Public Class AuftragMain
         If myForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
         End If
+        myForm.Dispose()
 
     End Sub
 
@@ -765,6 +771,7 @@ Public Class AuftragMain
         If myForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
         End If
+        myForm.Dispose()
     End Sub
 
 #End Region
@@ -773,6 +780,7 @@ Public Class AuftragMain
 
         Dim mySuchePersonForm As New FIPAFindPers(Me.m_datasource)
         mySuchePersonForm.ShowDialog()
+        mySuchePersonForm.Dispose()
     End Sub
 
     Private Sub cmdSaveAuftragMngmtAnsicht_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveAuftragMngmtAnsicht.Click
@@ -781,8 +789,8 @@ Public Class AuftragMain
 
                 ' Each column is stored by its Name, with Width and DisplayIndex as separate
                 ' entries. Renaming a column loses its saved layout.
-                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, col.Name.ToString, "Width", col.Width)
-                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", DRARALIOSecurityProvider.CurrentUser.ID, col.Name.ToString, "Index", col.DisplayIndex)
+                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name.ToString, "Width", col.Width)
+                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name.ToString, "Index", col.DisplayIndex)
 
             Next
             MsgBox("Speichern der Ansichtseinstellungen erfolgreich", MsgBoxStyle.Information)

@@ -1,3 +1,5 @@
+Imports TORTERIO.XMLStructure
+
 Public Class OrderListTests
     Public Sub New()
         TestHost.Reset()
@@ -22,6 +24,21 @@ Public Class OrderListTests
         Assert.Equal(1, sums.Count)
         Assert.Equal("Anna Albers", sums(0)("name_bearbeiter"))
         Assert.Equal(2, sums(0)("AggCount"))
+    End Sub
+
+    <Fact>
+    Public Sub J1_StartWithoutSignedInUserStillSetsUpTheList()
+        Dim main As AuftragMain = Nothing
+        Assert.Null(Message(Sub() main = Start(99), "OK"))
+        Assert.Equal(0, main.tscAuftragFilter.SelectedIndex)
+        Assert.False(main.splList.Panel2Collapsed)
+    End Sub
+
+    <Fact>
+    Public Sub J1_LoadErrorIsShown()
+        Dim frm = Host.Program.CreateHostForm(ConnectionString, "Reports", 1)
+        XMLProject.ActiveProject.AddDataSource(GarlaRen.My.Settings.DataSource, New TORTERIODataSource(ConnectionString.Replace("Database=garlaren", "Database=fehlt")))
+        Assert.Contains("Fehler beim Laden", Message(Sub() frm.Show(), "OK"))
     End Sub
 
     Private Function Numbers(ByVal main As AuftragMain) As List(Of Integer)
@@ -50,6 +67,26 @@ Public Class OrderListTests
         main = Start(2)
         main.tscAuftragFilter.SelectedIndex = 2
         Assert.Equal({202600001, 202600002, 202600005}, Numbers(main))
+    End Sub
+
+    <Fact>
+    Public Sub J2_FailedReloadIsShownAndLeavesNoStaleList()
+        AddStaff(1)
+        Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
+        AddOrder(1, proj, prod, 202600001)
+        Dim main = Start(1)
+        ' The plug-in's connection to the database is lost.
+        For Each row As DataRow In Db.RunQuery("SELECT ID FROM information_schema.PROCESSLIST WHERE ID<>CONNECTION_ID() AND DB='garlaren'").Rows
+            Db.ExcecuteNonQuery("KILL " & row("ID"))
+        Next
+        Assert.Contains("Fehler beim Laden der Aufträge", Message(Sub() main.tscAuftragFilter.SelectedIndex = 1, "OK"))
+        Assert.Empty(main.dgAuftrag.Rows)
+        Assert.Empty(main.dgSums.Rows)
+        Assert.False(main.tscProjekt.Enabled)
+
+        ' The next reload reconnects.
+        main.tscAuftragFilter.SelectedIndex = 0
+        Assert.Equal({202600001}, Numbers(main))
     End Sub
 
     <Fact>
