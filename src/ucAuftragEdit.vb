@@ -51,7 +51,7 @@ Public Class ucAuftragEdit
     End Sub
 
     ''' <summary>
-    ''' Any error during loading is swallowed, and the control shows whatever was filled up to that
+    ''' Any error during loading is shown, and the control shows whatever was filled up to that
     ''' point.
     ''' </summary>
     Private Sub ucAuftragEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -84,7 +84,7 @@ Public Class ucAuftragEdit
                 txtEmail.Text = DRARALIOSecurityProvider.CurrentUser.EMail & ""
             End If
         Catch ex As Exception
-
+            MsgBox("Fehler beim Laden des Auftrags!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -205,9 +205,9 @@ Public Class ucAuftragEdit
 
         End If
 
-        ' The order's current project is added to the include list, but an ID that is also on the
-        ' exclude list still drops out, because both conditions are ANDed.
-        If m_Mode = EditMode.Edit AndAlso (AddProjectIdIN <> String.Empty Or RemoveProjectIdIN <> String.Empty) Then
+        ' Where there is an include list, the order's current project is added to it, but an ID that
+        ' is also on the exclude list still drops out, because both conditions are ANDed.
+        If m_Mode = EditMode.Edit AndAlso AddProjectIdIN <> String.Empty Then
             AddProjectIdIN &= m_EditData("proj_id")
         End If
 
@@ -346,7 +346,8 @@ Public Class ucAuftragEdit
         Try
             ' The stored number is split into the first four characters and the rest.
             ' GetParameters joins them again, so an update writes the number back unchanged. A
-            ' shorter value throws here, and the catch below then skips every remaining field.
+            ' shorter value throws here, and the catch below then skips every remaining field,
+            ' shows the error and blocks saving.
             txtAuftrgsnummerT1.Text = m_EditData("auftragsnummer").ToString.Substring(0, 4)
             txtAuftrgsnummerT2.Text = Mid(m_EditData("auftragsnummer"), 5)
 
@@ -364,7 +365,7 @@ Public Class ucAuftragEdit
             numHour.Value = IIf(IsNumeric(m_EditData("aufwand")), m_EditData("aufwand"), 0)
             ' NumericUpDown throws when a value lies outside Minimum..Maximum. The maximums are
             ' 100 for erledigt and aufwand, 1000 for anzahl and 100000 for flaeche. Such a row
-            ' aborts FillValues at that field.
+            ' aborts FillValues at that field, and the order can't be saved over.
             numErledigt.Value = IIf(IsNumeric(m_EditData("erledigt")), m_EditData("erledigt"), 0)
             If Not IsDBNull(m_EditData("erledigungsdatum")) Then
                 datErledigt.Value = m_EditData("erledigungsdatum")
@@ -374,7 +375,8 @@ Public Class ucAuftragEdit
             End If
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Laden des Auftrags!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
+            cmdSave.Enabled = False
         End Try
     End Sub
 
@@ -652,11 +654,13 @@ Public Class ucAuftragEdit
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtBeschreibung.Text = dlg.txtEdit.Text
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub picEditProjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picEditProjects.Click
         Dim dlg As New FProjekte(m_ds)
         dlg.ShowDialog()
+        dlg.Dispose()
 
         ' The list is rebuilt after the dialog to show its changes, and the previous selection is
         ' not restored.
@@ -666,6 +670,7 @@ Public Class ucAuftragEdit
     Private Sub picTeilprodukt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTeilprodukt.Click, picAuftragstyp.Click
         Dim dlg As New FTeilprodukt(m_ds)
         dlg.ShowDialog()
+        dlg.Dispose()
 
         ' Rebinding fires SelectedValueChanged, which also rebuilds the order-type list.
         FillTeilproduktCombo()

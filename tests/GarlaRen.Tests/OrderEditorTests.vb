@@ -120,6 +120,32 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
+    Public Sub J7_EditWithOnlyExcludedProjectsListsAllOthers()
+        Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Projekt (UID, [Projekt-id], Aufnehmen) VALUES (2, @p, 0)", Db.GetNewParameter("p", m_Beta))
+        AddOrder(1, m_Gamma, m_Pflege, 202600005)
+        Dim main = Start(1)
+        SelectRow(main.dgAuftrag, 0)
+        main.tsbEdit.PerformClick()
+        Assert.Equal({"Bitte wählen...", "Alpha", "Gamma"}, Items(Editor(main).cmbProjekt))
+    End Sub
+
+    <Fact>
+    Public Sub J7_StoredValueTheEditorCannotShowIsReportedAndNotOverwritten()
+        AddOrder(1, m_Gamma, m_Pflege, 202600005, erledigt:=30)
+        Db.ExcecuteNonQuery("UPDATE ATB_Auftragserfassung SET Aufwand=150")
+        Dim main = Start(1)
+        SelectRow(main.dgAuftrag, 0)
+        Assert.Contains("Fehler beim Laden des Auftrags", Message(Sub() main.tsbEdit.PerformClick(), "OK"))
+        Dim ed = Editor(main)
+        Assert.False(ed.cmdSave.Enabled)
+        ed.cmdSave.PerformClick()
+        Dim stored = Db.RunQuery("SELECT Aufwand, Erledigt FROM ATB_Auftragserfassung").Rows(0)
+        Assert.Equal({150D, 30D}, {CDec(stored("Aufwand")), CDec(stored("Erledigt"))})
+        ed.cmdCancel.PerformClick()
+        Assert.Null(Editor(main))
+    End Sub
+
+    <Fact>
     Public Sub J9_LongTextEditorTakesTextOnlyOnOK()
         Dim main = Start(1)
         main.tsbNew.PerformClick()
