@@ -40,6 +40,7 @@ Public Class FBearbeiter
         tb = m_ds.RunQuery("SELECT * FROM ixUser where ID in (SELECT UID FROM ATB_BEARBEITER) ORDER by NAME")
 
         Me.lstUser.Items.Clear()
+        Me.cmdDelte.Enabled = False
 
         For Each dr As DataRow In tb.Rows
             With dr
@@ -80,6 +81,7 @@ Public Class FBearbeiter
                 ' The row is removed locally, and the combo is refilled so the user can be added
                 ' again.
                 Me.lstUser.Items.Remove(lvi)
+                Me.cmdDelte.Enabled = False
 
                 FillCmb()
             End If

@@ -126,7 +126,7 @@ Public Class FBearbeiter2Bearb
             FillList()
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Zuweisen des Bearbeiters!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
 
     End Sub
@@ -140,7 +140,7 @@ Public Class FBearbeiter2Bearb
             FillList()
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Entfernen der Zuweisung!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 

@@ -28,6 +28,7 @@ Public Class FBearbeiter2Projekt
             Me.cmbBear.ValueMember = "ID"
             Me.cmbBear.DataSource = dt
         Catch ex As Exception
+            MsgBox("Fehler beim Laden der Bearbeiter!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -65,6 +66,7 @@ Public Class FBearbeiter2Projekt
             Me.cmbProjekt.Enabled = True
 
         Catch ex As Exception
+            MsgBox("Fehler beim Laden der Projekte!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -126,6 +128,7 @@ Public Class FBearbeiter2Projekt
             Me.FillProjectCombo()
             Me.FillList()
         Catch ex As Exception
+            MsgBox("Fehler beim Zuweisen des Projekts!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -135,6 +138,7 @@ Public Class FBearbeiter2Projekt
             Me.FillProjectCombo()
             Me.FillList()
         Catch ex As Exception
+            MsgBox("Fehler beim Entfernen der Zuweisung!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -156,6 +160,7 @@ Public Class FBearbeiter2Projekt
             row("Aufnehmen") = bAuf
             Me.lstProjekt.Invalidate()
         Catch ex As Exception
+            MsgBox("Fehler beim Ändern der Zuweisung!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 

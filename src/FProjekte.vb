@@ -175,12 +175,16 @@ Public Class FProjekte
                 txtDesc.Text = fTxt.txtEdit.Text
                 Dim l_sqlString As String = "UPDATE ATB_Projekte SET Beschreibung=@desc WHERE [Auto-id]=" & CInt(row("auto-id"))
                 m_ds.RunQuery(l_sqlString, m_ds.GetNewParameter("desc", AESCrypto.Encrypt(txtDesc.Text, m_key)))
+                row("Beschreibung") = txtDesc.Text
             End If
+            fTxt.Dispose()
         End If
     End Sub
 
     Private Sub mnuDestProj_Click(sender As Object, e As EventArgs) Handles mnuDestProj.Click
-        If lstUser.SelectedItems.Count = 1 Then
+        ' A project already chosen as a source can't become the target.
+        If lstUser.SelectedItems.Count = 1 AndAlso Not mnuSrcProjects.DropDownItems.Cast(Of ToolStripItem).Any(Function(itm) itm.Tag Is lstUser.SelectedItems(0)) Then
+            If mnuDestProj.Tag IsNot Nothing Then DirectCast(mnuDestProj.Tag, ListViewItem).BackColor = Color.White
             mnuDestProj.Tag = lstUser.SelectedItems(0)
             lstUser.SelectedItems(0).BackColor = Color.LightGreen
             mnuDestProj.Text = "Zielprojekt (" & lstUser.SelectedItems(0).Text & ")"
@@ -191,7 +195,8 @@ Public Class FProjekte
     End Sub
 
     Private Sub mnuSrcProjects_Click(sender As Object, e As EventArgs) Handles mnuSrcProjects.Click
-        If lstUser.SelectedItems.Count = 1 Then
+        ' The target can't be a source too, or the merge would delete it.
+        If lstUser.SelectedItems.Count = 1 AndAlso lstUser.SelectedItems(0) IsNot mnuDestProj.Tag Then
             ' Clicking this dropdown entry later removes it from the source list.
             Dim l_item As ToolStripItem = mnuSrcProjects.DropDownItems.Add(lstUser.SelectedItems(0).Text & " entfernen", Nothing, AddressOf SrcProjectSubItemClicked)
             l_item.Tag = lstUser.SelectedItems(0)
@@ -205,6 +210,8 @@ Public Class FProjekte
 
     Private Sub SrcProjectSubItemClicked(sender As Object, e As EventArgs)
         mnuSrcProjects.DropDownItems.Remove(sender)
+        DirectCast(DirectCast(sender, ToolStripItem).Tag, ListViewItem).BackColor = Color.White
+        mnuProjektUnion.Enabled = mnuDestProj.Tag IsNot Nothing AndAlso mnuSrcProjects.DropDownItems.Count > 0
     End Sub
 
     Private Sub mnuProjektUnion_Click(sender As Object, e As EventArgs) Handles mnuProjektUnion.Click
@@ -230,7 +237,7 @@ Public Class FProjekte
             FillCmb()
             FillList()
         Catch ex As Exception
-
+            MsgBox("Fehler beim Zusammenführen der Projekte!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Projekte zusammenführen...")
         End Try
 
 

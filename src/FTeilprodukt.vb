@@ -26,7 +26,8 @@ Public Class FTeilprodukt
 
     Private Sub LoadProducts()
         Try
-            ' Any error here is swallowed, and m_dtprod keeps whatever it held at that point.
+            ' An error here is shown, and m_dtprod is then an empty table, so no half-read list is
+            ' shown.
             m_dtprod = m_ds.RunQuery("SELECT * FROM ATB_Produktkatalog")
             If Not m_dtprod Is Nothing AndAlso m_dtprod.Rows.Count > 0 Then
 
@@ -39,7 +40,10 @@ Public Class FTeilprodukt
 
             End If
         Catch ex As Exception
-
+            m_dtprod = New DataTable
+            m_dtprod.Columns.Add("Teilprodukt")
+            m_dtprod.Columns.Add("Auftragstyp")
+            MsgBox("Fehler beim Laden der Produkte!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Fehler...")
         End Try
     End Sub
 
@@ -116,7 +120,7 @@ Public Class FTeilprodukt
                 FillList()
                 FillTeilprodukt()
             Catch ex As Exception
-
+                MsgBox("Fehler beim Anlegen des Produkts!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Produkt anlegen...")
             End Try
 
         Else
@@ -146,7 +150,7 @@ Public Class FTeilprodukt
 
 
         Catch ex As Exception
-
+            MsgBox("Fehler beim Löschen des Produkts!" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Produkt löschen...")
         End Try
     End Sub
 

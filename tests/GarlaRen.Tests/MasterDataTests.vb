@@ -54,6 +54,23 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub J14_DeleteIsOffOnceNoStaffIsSelected()
+        AddStaff(1, 2)
+        Dim main = Start(1)
+        InDialog(Sub() main.tsbEditUsers.PerformClick(),
+                 Sub(dlg)
+                     Dim frm = DirectCast(dlg, FBearbeiter)
+                     frm.lstUser.Items(1).Selected = True
+                     Message(Sub() frm.cmdDelte.PerformClick(), "Yes")
+                     Assert.False(frm.cmdDelte.Enabled)
+                     frm.lstUser.Items(0).Selected = True
+                     frm.cmbUsers.SelectedValue = 3
+                     frm.cmdAdd.PerformClick()
+                     Assert.False(frm.cmdDelte.Enabled)
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J15_StaffToStaffAssignments()
         AddStaff(1, 2, 3)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
@@ -181,6 +198,35 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub J17_MergeKeepsTheTargetProject()
+        AddStaff(1)
+        Dim prod = AddProduct("Kartierung", "Neuaufnahme")
+        Dim quelle = AddProject("Quelle"), ziel = AddProject("Ziel")
+        AddOrder(1, quelle, prod, 202600001)
+        AddOrder(1, ziel, prod, 202600002)
+        Dim main = Start(1)
+        OpenEditorIcon(main, "projects",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FProjekte)
+                ' A source can't become the target, nor the target a source.
+                frm.lstUser.Items(1).Selected = True
+                frm.mnuSrcProjects.PerformClick()
+                frm.mnuDestProj.PerformClick()
+                Assert.Null(frm.mnuDestProj.Tag)
+                frm.mnuCancelUnion.PerformClick()
+                frm.mnuDestProj.PerformClick()
+                frm.mnuSrcProjects.PerformClick()
+                Assert.Equal(0, frm.mnuSrcProjects.DropDownItems.Count)
+                frm.lstUser.Items(0).Selected = True
+                frm.mnuSrcProjects.PerformClick()
+                frm.mnuProjektUnion.PerformClick()
+                Assert.Equal({"Ziel"}, ListTexts(frm.lstUser))
+            End Sub)
+        Assert.Equal({"Ziel|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
+        Assert.Equal({ziel, ziel}, Db.RunQuery("SELECT [Projekt-id] FROM ATB_Auftragserfassung").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub J17_AddsProjectFromConstructionProjectOnce()
         AddStaff(1)
         Dim main = Start(1)
@@ -244,5 +290,23 @@ Public Class MasterDataTests
                 Assert.Equal({"Kartierung|Neuaufnahme"}, ListTexts(frm.lstItems))
             End Sub)
         Assert.Equal({"Kartierung|Neuaufnahme"}, Decrypted("SELECT Teilprodukt, Auftragstyp FROM ATB_Produktkatalog"))
+    End Sub
+
+    <Fact>
+    Public Sub J18_FailedReloadOfCatalogueIsShown()
+        AddStaff(1)
+        AddProduct("Kartierung", "Neuaufnahme")
+        Dim main = Start(1)
+        OpenEditorIcon(main, "products",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FTeilprodukt)
+                ' Another program stores a row it did not encrypt.
+                Db.ExcecuteNonQuery("INSERT INTO ATB_Produktkatalog (Teilprodukt, Auftragstyp) VALUES ('Vermessung', 'Absteckung')")
+                frm.cmbTeilprodukt.Text = "Kartierung"
+                frm.cmbAuftragstyp.Text = "Pflege"
+                Assert.Contains("Fehler beim Laden der Produkte", Message(Sub() frm.cmdCreate.PerformClick(), "OK"))
+                Assert.Empty(frm.lstItems.Items)
+                Db.ExcecuteNonQuery("DELETE FROM ATB_Produktkatalog WHERE Teilprodukt='Vermessung'")
+            End Sub)
     End Sub
 End Class
