@@ -70,14 +70,14 @@ Public Module TestHost
 
     ''' <summary>
     ''' Answers the next modal dialog or message box: a timer started before the click finds the
-    ''' newest open form and hands it to answer.
+    ''' newest open modal form and hands it to answer.
     ''' </summary>
     Public Function WhenDialog(ByVal answer As Action(Of Form)) As Timer
         Dim known = Application.OpenForms.Cast(Of Form).ToList
         Dim t As New Timer With {.Interval = 200}
         s_Timers.Add(t)
         AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not known.Contains(f) AndAlso f.Visible)
+                               Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not known.Contains(f) AndAlso f.Visible AndAlso f.Modal)
                                If dlg Is Nothing Then Return
                                t.Stop()
                                answer(dlg)
