@@ -28,7 +28,7 @@ Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
 Me.OK_Button = New System.Windows.Forms.Button()
 Me.cmbProjects = New System.Windows.Forms.ComboBox()
 Me.Label1 = New System.Windows.Forms.Label()
-Me.lstUser = New TORTERIO.TORTERIO_ListView()
+Me.lstProjekte = New TORTERIO.TORTERIO_ListView()
 Me.colName = New System.Windows.Forms.ColumnHeader()
 Me.cmnuProjects = New System.Windows.Forms.ContextMenuStrip(Me.components)
 Me.mnuDestProj = New System.Windows.Forms.ToolStripMenuItem()
@@ -93,24 +93,24 @@ Me.Label1.Size = New System.Drawing.Size(43, 13)
 Me.Label1.TabIndex = 2
 Me.Label1.Text = "Projekt:"
 '
-'lstUser
+'lstProjekte
 '
-Me.lstUser.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+Me.lstProjekte.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-Me.lstUser.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colName})
-Me.TableLayoutPanel2.SetColumnSpan(Me.lstUser, 3)
-Me.lstUser.ContextMenuStrip = Me.cmnuProjects
-Me.lstUser.FullRowSelect = True
-Me.lstUser.HideSelection = False
-Me.lstUser.Location = New System.Drawing.Point(3, 55)
-Me.lstUser.MultiSelect = False
-Me.lstUser.Name = "lstUser"
-Me.TableLayoutPanel2.SetRowSpan(Me.lstUser, 2)
-Me.lstUser.Size = New System.Drawing.Size(537, 157)
-Me.lstUser.TabIndex = 2
-Me.lstUser.UseCompatibleStateImageBehavior = False
-Me.lstUser.View = System.Windows.Forms.View.Details
+Me.lstProjekte.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.colName})
+Me.TableLayoutPanel2.SetColumnSpan(Me.lstProjekte, 3)
+Me.lstProjekte.ContextMenuStrip = Me.cmnuProjects
+Me.lstProjekte.FullRowSelect = True
+Me.lstProjekte.HideSelection = False
+Me.lstProjekte.Location = New System.Drawing.Point(3, 55)
+Me.lstProjekte.MultiSelect = False
+Me.lstProjekte.Name = "lstProjekte"
+Me.TableLayoutPanel2.SetRowSpan(Me.lstProjekte, 2)
+Me.lstProjekte.Size = New System.Drawing.Size(537, 157)
+Me.lstProjekte.TabIndex = 2
+Me.lstProjekte.UseCompatibleStateImageBehavior = False
+Me.lstProjekte.View = System.Windows.Forms.View.Details
 '
 'colName
 '
@@ -165,7 +165,7 @@ Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(Syste
 Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
 Me.TableLayoutPanel2.Controls.Add(Me.cmbProjects, 1, 1)
 Me.TableLayoutPanel2.Controls.Add(Me.Label1, 0, 1)
-Me.TableLayoutPanel2.Controls.Add(Me.lstUser, 0, 2)
+Me.TableLayoutPanel2.Controls.Add(Me.lstProjekte, 0, 2)
 Me.TableLayoutPanel2.Controls.Add(Me.cmdAdd, 2, 1)
 Me.TableLayoutPanel2.Controls.Add(Me.txtDesc, 0, 5)
 Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 4)
@@ -310,7 +310,7 @@ Me.ResumeLayout(False)
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents cmbProjects As System.Windows.Forms.ComboBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents lstUser As System.Windows.Forms.ListView
+    Friend WithEvents lstProjekte As System.Windows.Forms.ListView
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents colName As System.Windows.Forms.ColumnHeader
     Friend WithEvents cmdDelte As System.Windows.Forms.Button

@@ -11,14 +11,14 @@ Public Class FProjekte
         m_ds = ds
     End Sub
 
-    Private Sub FBearbeiter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FProjekte_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The key is derived on every load, and it must match the one used when rows were written,
         ' or stored names and descriptions cannot be decrypted. 32 bytes become a 44-character
         ' Base64 string.
         m_key = Convert.ToBase64String(TORTERIO.Crypto.PasswordDeriveBytes.DeriveBytes(32, "<password>", "<salt>"))
         FillCmb()
-        FillCmdBaup()
+        FillCmbBaup()
         FillList()
     End Sub
 
@@ -51,7 +51,7 @@ Public Class FProjekte
         cmbProjects.DataSource = dtProj
     End Sub
 
-    Private Sub FillCmdBaup()
+    Private Sub FillCmbBaup()
 
         Try
             ' Grouping collapses repeated rows into one entry per project number and name.
@@ -94,9 +94,9 @@ Public Class FProjekte
         Dim dtView As New DataView(dt, "", "Name", DataViewRowState.CurrentRows)
         dt = dtView.ToTable()
 
-        lstUser.Items.Clear()
+        lstProjekte.Items.Clear()
         For Each r As DataRow In dt.Rows
-            Dim item As ListViewItem = lstUser.Items.Add(r("Name"))
+            Dim item As ListViewItem = lstProjekte.Items.Add(r("Name"))
             item.Name = "Name"
             ' The Tag holds the decrypted row. Delete, edit and merge all read auto-id and
             ' Beschreibung from it.
@@ -109,12 +109,12 @@ Public Class FProjekte
         Me.Close()
     End Sub
 
-    Private Sub lstUser_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lstUser.ItemSelectionChanged
-        cmdDelte.Enabled = lstUser.SelectedItems.Count > 0
-        cmdEditText.Enabled = lstUser.SelectedItems.Count > 0
+    Private Sub lstUser_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lstProjekte.ItemSelectionChanged
+        cmdDelte.Enabled = lstProjekte.SelectedItems.Count > 0
+        cmdEditText.Enabled = lstProjekte.SelectedItems.Count > 0
 
-        If lstUser.SelectedItems.Count > 0 Then
-            txtDesc.Text = (DirectCast(lstUser.SelectedItems(0).Tag, DataRow))("Beschreibung").ToString
+        If lstProjekte.SelectedItems.Count > 0 Then
+            txtDesc.Text = (DirectCast(lstProjekte.SelectedItems(0).Tag, DataRow))("Beschreibung").ToString
         Else
             txtDesc.Text = ""
         End If
@@ -122,13 +122,13 @@ Public Class FProjekte
     End Sub
 
     Private Sub cmdDelte_Click(sender As Object, e As EventArgs) Handles cmdDelte.Click
-        Dim l_item As ListViewItem = lstUser.SelectedItems(0)
+        Dim l_item As ListViewItem = lstProjekte.SelectedItems(0)
         Dim l_row As DataRow = l_item.Tag
         ' A project can only be deleted while no order refers to it.
         If CInt(m_ds.GetValue("SELECT Count([projekt-id]) FROM ATB_Auftragserfassung WHERE [projekt-id]=" & CInt(l_row("auto-id")))) = 0 Then
             If MsgBox("Wollen Sie dieses Projekt wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Projekt löschen...") = MsgBoxResult.Yes Then
                 m_ds.RunQuery("DELETE FROM ATB_Projekte WHERE [auto-ID]=" & CInt(l_row("auto-id")))
-                lstUser.Items.Remove(l_item)
+                lstProjekte.Items.Remove(l_item)
                 FillCmb()
             End If
         Else
@@ -167,8 +167,8 @@ Public Class FProjekte
     End Sub
 
     Private Sub cmdEditText_Click(sender As Object, e As EventArgs) Handles cmdEditText.Click
-        If lstUser.SelectedItems.Count > 0 Then
-            Dim row As DataRow = lstUser.SelectedItems(0).Tag
+        If lstProjekte.SelectedItems.Count > 0 Then
+            Dim row As DataRow = lstProjekte.SelectedItems(0).Tag
             Dim fTxt As New FTextEdit
             fTxt.txtEdit.Text = txtDesc.Text
             If fTxt.ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -183,11 +183,11 @@ Public Class FProjekte
 
     Private Sub mnuDestProj_Click(sender As Object, e As EventArgs) Handles mnuDestProj.Click
         ' A project already chosen as a source can't become the target.
-        If lstUser.SelectedItems.Count = 1 AndAlso Not mnuSrcProjects.DropDownItems.Cast(Of ToolStripItem).Any(Function(itm) itm.Tag Is lstUser.SelectedItems(0)) Then
+        If lstProjekte.SelectedItems.Count = 1 AndAlso Not mnuSrcProjects.DropDownItems.Cast(Of ToolStripItem).Any(Function(itm) itm.Tag Is lstProjekte.SelectedItems(0)) Then
             If mnuDestProj.Tag IsNot Nothing Then DirectCast(mnuDestProj.Tag, ListViewItem).BackColor = Color.White
-            mnuDestProj.Tag = lstUser.SelectedItems(0)
-            lstUser.SelectedItems(0).BackColor = Color.LightGreen
-            mnuDestProj.Text = "Zielprojekt (" & lstUser.SelectedItems(0).Text & ")"
+            mnuDestProj.Tag = lstProjekte.SelectedItems(0)
+            lstProjekte.SelectedItems(0).BackColor = Color.LightGreen
+            mnuDestProj.Text = "Zielprojekt (" & lstProjekte.SelectedItems(0).Text & ")"
             ' Merging becomes possible only once a target and at least one source are set.
             mnuProjektUnion.Enabled = mnuSrcProjects.DropDownItems.Count > 0
             mnuCancelUnion.Enabled = True
@@ -196,12 +196,12 @@ Public Class FProjekte
 
     Private Sub mnuSrcProjects_Click(sender As Object, e As EventArgs) Handles mnuSrcProjects.Click
         ' The target can't be a source too, or the merge would delete it.
-        If lstUser.SelectedItems.Count = 1 AndAlso lstUser.SelectedItems(0) IsNot mnuDestProj.Tag Then
+        If lstProjekte.SelectedItems.Count = 1 AndAlso lstProjekte.SelectedItems(0) IsNot mnuDestProj.Tag Then
             ' Clicking this dropdown entry later removes it from the source list.
-            Dim l_item As ToolStripItem = mnuSrcProjects.DropDownItems.Add(lstUser.SelectedItems(0).Text & " entfernen", Nothing, AddressOf SrcProjectSubItemClicked)
-            l_item.Tag = lstUser.SelectedItems(0)
+            Dim l_item As ToolStripItem = mnuSrcProjects.DropDownItems.Add(lstProjekte.SelectedItems(0).Text & " entfernen", Nothing, AddressOf SrcProjectSubItemClicked)
+            l_item.Tag = lstProjekte.SelectedItems(0)
 
-            lstUser.SelectedItems(0).BackColor = Color.LightCoral
+            lstProjekte.SelectedItems(0).BackColor = Color.LightCoral
             mnuProjektUnion.Enabled = mnuDestProj.Tag IsNot Nothing
             mnuCancelUnion.Enabled = True
 

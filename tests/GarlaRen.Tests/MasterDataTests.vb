@@ -165,31 +165,31 @@ Public Class MasterDataTests
                 Assert.Contains("exsistiert bereits", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
                 frm.cmbProjects.Text = ""
                 Assert.Contains("muß bitte ausfüllt werden", Message(Sub() frm.cmdAdd.PerformClick(), "OK"))
-                Assert.Equal({"Benutzt", "Neubau", "Zweit"}, ListTexts(frm.lstUser))
+                Assert.Equal({"Benutzt", "Neubau", "Zweit"}, ListTexts(frm.lstProjekte))
 
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 Assert.Contains("noch Aufträge zugewiesen", Message(Sub() frm.cmdDelte.PerformClick(), "OK"))
 
-                frm.lstUser.Items(1).Selected = True
+                frm.lstProjekte.Items(1).Selected = True
                 Assert.Equal("Beschreibung eins", frm.txtDesc.Text)
 
                 ' Merge "Benutzt" into "Zweit"; a cancelled merge first clears the marks.
-                frm.lstUser.Items(2).Selected = True
+                frm.lstProjekte.Items(2).Selected = True
                 frm.mnuDestProj.PerformClick()
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 frm.mnuSrcProjects.PerformClick()
-                Assert.Equal(Drawing.Color.LightCoral, frm.lstUser.Items(0).BackColor)
+                Assert.Equal(Drawing.Color.LightCoral, frm.lstProjekte.Items(0).BackColor)
                 frm.mnuCancelUnion.PerformClick()
-                Assert.Equal(Drawing.Color.White, frm.lstUser.Items(0).BackColor)
+                Assert.Equal(Drawing.Color.White, frm.lstProjekte.Items(0).BackColor)
                 Assert.False(frm.mnuProjektUnion.Enabled)
-                frm.lstUser.Items(2).Selected = True
+                frm.lstProjekte.Items(2).Selected = True
                 frm.mnuDestProj.PerformClick()
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 frm.mnuSrcProjects.PerformClick()
                 frm.mnuProjektUnion.PerformClick()
-                Assert.Equal({"Neubau", "Zweit"}, ListTexts(frm.lstUser))
+                Assert.Equal({"Neubau", "Zweit"}, ListTexts(frm.lstProjekte))
 
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelte.PerformClick(), "Yes"))
 
             End Sub)
@@ -209,7 +209,7 @@ Public Class MasterDataTests
             Sub(dlg)
                 Dim frm = DirectCast(dlg, FProjekte)
                 ' A source can't become the target, nor the target a source.
-                frm.lstUser.Items(1).Selected = True
+                frm.lstProjekte.Items(1).Selected = True
                 frm.mnuSrcProjects.PerformClick()
                 frm.mnuDestProj.PerformClick()
                 Assert.Null(frm.mnuDestProj.Tag)
@@ -217,10 +217,10 @@ Public Class MasterDataTests
                 frm.mnuDestProj.PerformClick()
                 frm.mnuSrcProjects.PerformClick()
                 Assert.Equal(0, frm.mnuSrcProjects.DropDownItems.Count)
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 frm.mnuSrcProjects.PerformClick()
                 frm.mnuProjektUnion.PerformClick()
-                Assert.Equal({"Ziel"}, ListTexts(frm.lstUser))
+                Assert.Equal({"Ziel"}, ListTexts(frm.lstProjekte))
             End Sub)
         Assert.Equal({"Ziel|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
         Assert.Equal({ziel, ziel}, Db.RunQuery("SELECT [Projekt-id] FROM ATB_Auftragserfassung").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
@@ -239,7 +239,7 @@ Public Class MasterDataTests
                 Assert.True(frm.cmdAddBaup.Enabled)
                 Assert.Contains("erfoldreich angelegt", Message(Sub() frm.cmdAddBaup.PerformClick(), "OK"))
                 Assert.Contains("exsistiert bereits", Message(Sub() frm.cmdAddBaup.PerformClick(), "OK"))
-                Assert.Equal({"Sanierung Schule (1002)"}, ListTexts(frm.lstUser))
+                Assert.Equal({"Sanierung Schule (1002)"}, ListTexts(frm.lstProjekte))
                 Assert.Equal({"Bitte einen Namen eingeben", "Sanierung Schule (1002)"}, Items(frm.cmbProjects))
             End Sub)
         Assert.Equal({"Sanierung Schule (1002)|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
@@ -254,7 +254,7 @@ Public Class MasterDataTests
         OpenEditorIcon(main, "projects",
             Sub(dlg)
                 Dim frm = DirectCast(dlg, FProjekte)
-                frm.lstUser.Items(0).Selected = True
+                frm.lstProjekte.Items(0).Selected = True
                 WhenDialog(Sub(edit)
                                DirectCast(edit, FTextEdit).txtEdit.Text = "neu"
                                Press(edit, "OK")
