@@ -34,7 +34,7 @@ Partial Class FBearbeiter
         Me.colMail = CType(New System.Windows.Forms.ColumnHeader, System.Windows.Forms.ColumnHeader)
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel
         Me.cmdAdd = New System.Windows.Forms.Button
-        Me.cmdDelte = New System.Windows.Forms.Button
+        Me.cmdDelete = New System.Windows.Forms.Button
         Me.TableLayoutPanel1.SuspendLayout()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.SuspendLayout()
@@ -157,19 +157,19 @@ Partial Class FBearbeiter
         Me.cmdAdd.Text = "Hinzufügen"
         Me.cmdAdd.UseVisualStyleBackColor = True
         '
-        'cmdDelte
+        'cmdDelete
         '
-        Me.cmdDelte.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.cmdDelte.Enabled = False
-        Me.cmdDelte.Image = CType(resources.GetObject("cmdDelte.Image"), System.Drawing.Image)
-        Me.cmdDelte.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.cmdDelte.Location = New System.Drawing.Point(15, 289)
-        Me.cmdDelte.Name = "cmdDelte"
-        Me.cmdDelte.Size = New System.Drawing.Size(73, 23)
-        Me.cmdDelte.TabIndex = 0
-        Me.cmdDelte.Text = "Löschen"
-        Me.cmdDelte.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.cmdDelte.UseVisualStyleBackColor = True
+        Me.cmdDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.cmdDelete.Enabled = False
+        Me.cmdDelete.Image = CType(resources.GetObject("cmdDelete.Image"), System.Drawing.Image)
+        Me.cmdDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdDelete.Location = New System.Drawing.Point(15, 289)
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(73, 23)
+        Me.cmdDelete.TabIndex = 0
+        Me.cmdDelete.Text = "Löschen"
+        Me.cmdDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdDelete.UseVisualStyleBackColor = True
         '
         'FBearbeiter
         '
@@ -177,7 +177,7 @@ Partial Class FBearbeiter
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(523, 327)
-        Me.Controls.Add(Me.cmdDelte)
+        Me.Controls.Add(Me.cmdDelete)
         Me.Controls.Add(Me.TableLayoutPanel2)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -203,7 +203,7 @@ Partial Class FBearbeiter
     Friend WithEvents colPNR As System.Windows.Forms.ColumnHeader
     Friend WithEvents colName As System.Windows.Forms.ColumnHeader
     Friend WithEvents colMail As System.Windows.Forms.ColumnHeader
-    Friend WithEvents cmdDelte As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents cmdAdd As System.Windows.Forms.Button
 
 End Class

@@ -40,13 +40,13 @@ Public Class FBearbeiter
         tb = m_ds.RunQuery("SELECT * FROM ixUser where ID in (SELECT UID FROM ATB_BEARBEITER) ORDER by NAME")
 
         Me.lstUser.Items.Clear()
-        Me.cmdDelte.Enabled = False
+        Me.cmdDelete.Enabled = False
 
         For Each dr As DataRow In tb.Rows
             With dr
                 Dim lvi As ListViewItem
                 lvi = lstUser.Items.Add(.Item("ID"))
-                ' The first subitem (the ID) is named too, since cmdDelte_Click looks it up by
+                ' The first subitem (the ID) is named too, since cmdDelete_Click looks it up by
                 ' "UID" and Mono does not name it with the item.
                 lvi.Name = "UID"
                 lvi.SubItems(0).Name = "UID"
@@ -64,10 +64,10 @@ Public Class FBearbeiter
     End Sub
 
     Private Sub lstUser_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lstUser.ItemSelectionChanged
-        Me.cmdDelte.Enabled = (lstUser.SelectedItems.Count > 0)
+        Me.cmdDelete.Enabled = (lstUser.SelectedItems.Count > 0)
     End Sub
 
-    Private Sub cmdDelte_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelte.Click
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Dim lvi As ListViewItem
 
         lvi = Me.lstUser.SelectedItems(0)
@@ -81,7 +81,7 @@ Public Class FBearbeiter
                 ' The row is removed locally, and the combo is refilled so the user can be added
                 ' again.
                 Me.lstUser.Items.Remove(lvi)
-                Me.cmdDelte.Enabled = False
+                Me.cmdDelete.Enabled = False
 
                 FillCmb()
             End If

@@ -44,7 +44,7 @@ Me.cmdEditText = New System.Windows.Forms.Button()
 Me.Label3 = New System.Windows.Forms.Label()
 Me.cmbBaupProjekte = New System.Windows.Forms.ComboBox()
 Me.cmdAddBaup = New System.Windows.Forms.Button()
-Me.cmdDelte = New System.Windows.Forms.Button()
+Me.cmdDelete = New System.Windows.Forms.Button()
 Me.TableLayoutPanel1.SuspendLayout()
 Me.cmnuProjects.SuspendLayout()
 Me.TableLayoutPanel2.SuspendLayout()
@@ -269,19 +269,19 @@ Me.cmdAddBaup.TabIndex = 1
 Me.cmdAddBaup.Text = "Hinzufügen"
 Me.cmdAddBaup.UseVisualStyleBackColor = True
 '
-'cmdDelte
+'cmdDelete
 '
-Me.cmdDelte.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-Me.cmdDelte.Enabled = False
-Me.cmdDelte.Image = CType(resources.GetObject("cmdDelte.Image"), System.Drawing.Image)
-Me.cmdDelte.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-Me.cmdDelte.Location = New System.Drawing.Point(15, 348)
-Me.cmdDelte.Name = "cmdDelte"
-Me.cmdDelte.Size = New System.Drawing.Size(73, 23)
-Me.cmdDelte.TabIndex = 0
-Me.cmdDelte.Text = "Löschen"
-Me.cmdDelte.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-Me.cmdDelte.UseVisualStyleBackColor = True
+Me.cmdDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+Me.cmdDelete.Enabled = False
+Me.cmdDelete.Image = CType(resources.GetObject("cmdDelete.Image"), System.Drawing.Image)
+Me.cmdDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+Me.cmdDelete.Location = New System.Drawing.Point(15, 348)
+Me.cmdDelete.Name = "cmdDelete"
+Me.cmdDelete.Size = New System.Drawing.Size(73, 23)
+Me.cmdDelete.TabIndex = 0
+Me.cmdDelete.Text = "Löschen"
+Me.cmdDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+Me.cmdDelete.UseVisualStyleBackColor = True
 '
 'FProjekte
 '
@@ -289,7 +289,7 @@ Me.AcceptButton = Me.OK_Button
 Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
 Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 Me.ClientSize = New System.Drawing.Size(567, 386)
-Me.Controls.Add(Me.cmdDelte)
+Me.Controls.Add(Me.cmdDelete)
 Me.Controls.Add(Me.TableLayoutPanel2)
 Me.Controls.Add(Me.TableLayoutPanel1)
 Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -313,7 +313,7 @@ Me.ResumeLayout(False)
     Friend WithEvents lstProjekte As System.Windows.Forms.ListView
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents colName As System.Windows.Forms.ColumnHeader
-    Friend WithEvents cmdDelte As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents cmdAdd As System.Windows.Forms.Button
     Friend WithEvents txtDesc As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -110,7 +110,7 @@ Public Class FProjekte
     End Sub
 
     Private Sub lstUser_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lstProjekte.ItemSelectionChanged
-        cmdDelte.Enabled = lstProjekte.SelectedItems.Count > 0
+        cmdDelete.Enabled = lstProjekte.SelectedItems.Count > 0
         cmdEditText.Enabled = lstProjekte.SelectedItems.Count > 0
 
         If lstProjekte.SelectedItems.Count > 0 Then
@@ -121,7 +121,7 @@ Public Class FProjekte
 
     End Sub
 
-    Private Sub cmdDelte_Click(sender As Object, e As EventArgs) Handles cmdDelte.Click
+    Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         Dim l_item As ListViewItem = lstProjekte.SelectedItems(0)
         Dim l_row As DataRow = l_item.Tag
         ' A project can only be deleted while no order refers to it.

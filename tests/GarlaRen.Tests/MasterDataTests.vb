@@ -44,9 +44,9 @@ Public Class MasterDataTests
                      Assert.Equal(2, frm.lstUser.Items.Count)
 
                      frm.lstUser.Items(0).Selected = True
-                     Assert.Contains("Bearbeiter kann nicht gelöscht werden", Message(Sub() frm.cmdDelte.PerformClick(), "OK"))
+                     Assert.Contains("Bearbeiter kann nicht gelöscht werden", Message(Sub() frm.cmdDelete.PerformClick(), "OK"))
                      frm.lstUser.Items(1).Selected = True
-                     Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelte.PerformClick(), "Yes"))
+                     Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelete.PerformClick(), "Yes"))
                      Assert.Equal({"1|P001|Anna Albers|anna.albers@example.org"}, ListTexts(frm.lstUser))
                      Assert.Contains("Bernd Brandt", Items(frm.cmbUsers))
                  End Sub)
@@ -61,12 +61,12 @@ Public Class MasterDataTests
                  Sub(dlg)
                      Dim frm = DirectCast(dlg, FBearbeiter)
                      frm.lstUser.Items(1).Selected = True
-                     Message(Sub() frm.cmdDelte.PerformClick(), "Yes")
-                     Assert.False(frm.cmdDelte.Enabled)
+                     Message(Sub() frm.cmdDelete.PerformClick(), "Yes")
+                     Assert.False(frm.cmdDelete.Enabled)
                      frm.lstUser.Items(0).Selected = True
                      frm.cmbUsers.SelectedValue = 3
                      frm.cmdAdd.PerformClick()
-                     Assert.False(frm.cmdDelte.Enabled)
+                     Assert.False(frm.cmdDelete.Enabled)
                  End Sub)
     End Sub
 
@@ -168,7 +168,7 @@ Public Class MasterDataTests
                 Assert.Equal({"Benutzt", "Neubau", "Zweit"}, ListTexts(frm.lstProjekte))
 
                 frm.lstProjekte.Items(0).Selected = True
-                Assert.Contains("noch Aufträge zugewiesen", Message(Sub() frm.cmdDelte.PerformClick(), "OK"))
+                Assert.Contains("noch Aufträge zugewiesen", Message(Sub() frm.cmdDelete.PerformClick(), "OK"))
 
                 frm.lstProjekte.Items(1).Selected = True
                 Assert.Equal("Beschreibung eins", frm.txtDesc.Text)
@@ -190,7 +190,7 @@ Public Class MasterDataTests
                 Assert.Equal({"Neubau", "Zweit"}, ListTexts(frm.lstProjekte))
 
                 frm.lstProjekte.Items(0).Selected = True
-                Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelte.PerformClick(), "Yes"))
+                Assert.Contains("wirklich löschen", Message(Sub() frm.cmdDelete.PerformClick(), "Yes"))
 
             End Sub)
         Assert.Equal({"Zweit|"}, Decrypted("SELECT Name, Beschreibung FROM ATB_Projekte"))
