@@ -30,8 +30,8 @@ Partial Class FBearbeiter2Bearb
         Me.lstBearb = New System.Windows.Forms.ListBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.cmbZuw = New System.Windows.Forms.Button()
-        Me.cmbDelete = New System.Windows.Forms.Button()
+        Me.cmdZuw = New System.Windows.Forms.Button()
+        Me.cmdDelete = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -101,28 +101,28 @@ Partial Class FBearbeiter2Bearb
         Me.Label3.TabIndex = 4
         Me.Label3.Text = "Bearbeiter (Ziel):"
         '
-        'cmbZuw
+        'cmdZuw
         '
-        Me.cmbZuw.Enabled = False
-        Me.cmbZuw.Location = New System.Drawing.Point(326, 47)
-        Me.cmbZuw.Name = "cmbZuw"
-        Me.cmbZuw.Size = New System.Drawing.Size(75, 21)
-        Me.cmbZuw.TabIndex = 6
-        Me.cmbZuw.Text = "Zuweisen"
-        Me.cmbZuw.UseVisualStyleBackColor = True
+        Me.cmdZuw.Enabled = False
+        Me.cmdZuw.Location = New System.Drawing.Point(326, 47)
+        Me.cmdZuw.Name = "cmdZuw"
+        Me.cmdZuw.Size = New System.Drawing.Size(75, 21)
+        Me.cmdZuw.TabIndex = 6
+        Me.cmdZuw.Text = "Zuweisen"
+        Me.cmdZuw.UseVisualStyleBackColor = True
         '
-        'cmbDelete
+        'cmdDelete
         '
-        Me.cmbDelete.Enabled = False
-        Me.cmbDelete.Image = CType(resources.GetObject("cmbDelete.Image"), System.Drawing.Image)
-        Me.cmbDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.cmbDelete.Location = New System.Drawing.Point(326, 74)
-        Me.cmbDelete.Name = "cmbDelete"
-        Me.cmbDelete.Size = New System.Drawing.Size(75, 23)
-        Me.cmbDelete.TabIndex = 6
-        Me.cmbDelete.Text = "Löschen  "
-        Me.cmbDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.cmbDelete.UseVisualStyleBackColor = True
+        Me.cmdDelete.Enabled = False
+        Me.cmdDelete.Image = CType(resources.GetObject("cmdDelete.Image"), System.Drawing.Image)
+        Me.cmdDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdDelete.Location = New System.Drawing.Point(326, 74)
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(75, 23)
+        Me.cmdDelete.TabIndex = 6
+        Me.cmdDelete.Text = "Löschen  "
+        Me.cmdDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdDelete.UseVisualStyleBackColor = True
         '
         'FBearbeiter2Bearb
         '
@@ -130,8 +130,8 @@ Partial Class FBearbeiter2Bearb
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(410, 305)
-        Me.Controls.Add(Me.cmbDelete)
-        Me.Controls.Add(Me.cmbZuw)
+        Me.Controls.Add(Me.cmdDelete)
+        Me.Controls.Add(Me.cmdZuw)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.lstBearb)
@@ -158,6 +158,6 @@ Partial Class FBearbeiter2Bearb
     Friend WithEvents lstBearb As System.Windows.Forms.ListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents cmbZuw As System.Windows.Forms.Button
-    Friend WithEvents cmbDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdZuw As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
 End Class

@@ -90,9 +90,9 @@ Public Class FBearbeiter2Bearb
 
     Private Sub cmbBearbDest_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbBearbDest.SelectedValueChanged
         If TypeOf cmbBearbDest.SelectedValue Is Integer Then
-            cmbZuw.Enabled = True
+            cmdZuw.Enabled = True
         Else
-            cmbZuw.Enabled = False
+            cmdZuw.Enabled = False
         End If
     End Sub
 
@@ -105,19 +105,19 @@ Public Class FBearbeiter2Bearb
         Try
             If lstBearb.DataSource IsNot Nothing AndAlso lstBearb.ValueMember <> String.Empty Then
                 If TypeOf lstBearb.SelectedValue Is Integer Then
-                    cmbDelete.Enabled = True
+                    cmdDelete.Enabled = True
                 Else
-                    cmbDelete.Enabled = False
+                    cmdDelete.Enabled = False
                 End If
             Else
-                cmbDelete.Enabled = False
+                cmdDelete.Enabled = False
             End If
         Catch ex As Exception
-            cmbDelete.Enabled = False
+            cmdDelete.Enabled = False
         End Try
     End Sub
 
-    Private Sub cmbZuw_Click(sender As Object, e As EventArgs) Handles cmbZuw.Click
+    Private Sub cmdZuw_Click(sender As Object, e As EventArgs) Handles cmdZuw.Click
         Try
             m_ds.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Bearbeiter (S_UID,D_UID) VALUES (" & cmbBearbSrc.SelectedValue & "," & cmbBearbDest.SelectedValue & ")")
 
@@ -131,7 +131,7 @@ Public Class FBearbeiter2Bearb
 
     End Sub
 
-    Private Sub cmbDelete_Click(sender As Object, e As EventArgs) Handles cmbDelete.Click
+    Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         Try
             m_ds.ExcecuteNonQuery("DELETE FROM ATB_Bearbeiter_zu_Bearbeiter WHERE [S_UID]=" & cmbBearbSrc.SelectedValue & " AND D_UID=" & lstBearb.SelectedValue)
 

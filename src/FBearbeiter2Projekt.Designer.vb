@@ -25,8 +25,8 @@ Partial Class FBearbeiter2Projekt
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FBearbeiter2Projekt))
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.OK_Button = New System.Windows.Forms.Button()
-        Me.cmbDelete = New System.Windows.Forms.Button()
-        Me.cmbZuw = New System.Windows.Forms.Button()
+        Me.cmdDelete = New System.Windows.Forms.Button()
+        Me.cmdZuw = New System.Windows.Forms.Button()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.lstProjekt = New System.Windows.Forms.ListBox()
@@ -57,28 +57,28 @@ Partial Class FBearbeiter2Projekt
         Me.OK_Button.TabIndex = 0
         Me.OK_Button.Text = "OK"
         '
-        'cmbDelete
+        'cmdDelete
         '
-        Me.cmbDelete.Enabled = False
-        Me.cmbDelete.Image = CType(resources.GetObject("cmbDelete.Image"), System.Drawing.Image)
-        Me.cmbDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.cmbDelete.Location = New System.Drawing.Point(326, 67)
-        Me.cmbDelete.Name = "cmbDelete"
-        Me.cmbDelete.Size = New System.Drawing.Size(75, 23)
-        Me.cmbDelete.TabIndex = 4
-        Me.cmbDelete.Text = "Löschen  "
-        Me.cmbDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.cmbDelete.UseVisualStyleBackColor = True
+        Me.cmdDelete.Enabled = False
+        Me.cmdDelete.Image = CType(resources.GetObject("cmdDelete.Image"), System.Drawing.Image)
+        Me.cmdDelete.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdDelete.Location = New System.Drawing.Point(326, 67)
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(75, 23)
+        Me.cmdDelete.TabIndex = 4
+        Me.cmdDelete.Text = "Löschen  "
+        Me.cmdDelete.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdDelete.UseVisualStyleBackColor = True
         '
-        'cmbZuw
+        'cmdZuw
         '
-        Me.cmbZuw.Enabled = False
-        Me.cmbZuw.Location = New System.Drawing.Point(326, 40)
-        Me.cmbZuw.Name = "cmbZuw"
-        Me.cmbZuw.Size = New System.Drawing.Size(75, 21)
-        Me.cmbZuw.TabIndex = 2
-        Me.cmbZuw.Text = "Zuweisen"
-        Me.cmbZuw.UseVisualStyleBackColor = True
+        Me.cmdZuw.Enabled = False
+        Me.cmdZuw.Location = New System.Drawing.Point(326, 40)
+        Me.cmdZuw.Name = "cmdZuw"
+        Me.cmdZuw.Size = New System.Drawing.Size(75, 21)
+        Me.cmdZuw.TabIndex = 2
+        Me.cmdZuw.Text = "Zuweisen"
+        Me.cmdZuw.UseVisualStyleBackColor = True
         '
         'Label3
         '
@@ -132,8 +132,8 @@ Partial Class FBearbeiter2Projekt
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(411, 292)
-        Me.Controls.Add(Me.cmbDelete)
-        Me.Controls.Add(Me.cmbZuw)
+        Me.Controls.Add(Me.cmdDelete)
+        Me.Controls.Add(Me.cmdZuw)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.lstProjekt)
@@ -154,8 +154,8 @@ Partial Class FBearbeiter2Projekt
     End Sub
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OK_Button As System.Windows.Forms.Button
-    Friend WithEvents cmbDelete As System.Windows.Forms.Button
-    Friend WithEvents cmbZuw As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdZuw As System.Windows.Forms.Button
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents lstProjekt As System.Windows.Forms.ListBox

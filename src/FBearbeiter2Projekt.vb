@@ -98,15 +98,15 @@ Public Class FBearbeiter2Projekt
             ' the delete button.
             If Not Me.lstProjekt.DataSource Is Nothing AndAlso Me.lstProjekt.ValueMember <> String.Empty Then
                 If TypeOf Me.lstProjekt.SelectedValue Is Integer Then
-                    Me.cmbDelete.Enabled = True
+                    Me.cmdDelete.Enabled = True
                 Else
-                    Me.cmbDelete.Enabled = False
+                    Me.cmdDelete.Enabled = False
                 End If
             Else
-                Me.cmbDelete.Enabled = False
+                Me.cmdDelete.Enabled = False
             End If
         Catch ex As Exception
-            Me.cmbDelete.Enabled = False
+            Me.cmdDelete.Enabled = False
         End Try
     End Sub
 
@@ -120,7 +120,7 @@ Public Class FBearbeiter2Projekt
         Me.Close()
     End Sub
 
-    Private Sub cmbZuw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbZuw.Click
+    Private Sub cmdZuw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZuw.Click
         Try
             ' New assignments start as included (-1). Both lists are refilled so the project moves
             ' from the combo to the list.
@@ -132,7 +132,7 @@ Public Class FBearbeiter2Projekt
         End Try
     End Sub
 
-    Private Sub cmbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbDelete.Click
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
             m_ds.ExcecuteNonQuery("DELETE FROM ATB_Bearbeiter_zu_Projekt WHERE UID=" & Me.cmbBear.SelectedValue & " AND [Projekt-Id]=" & Me.lstProjekt.SelectedValue)
             Me.FillProjectCombo()
@@ -166,9 +166,9 @@ Public Class FBearbeiter2Projekt
 
     Private Sub cmbProjekt_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbProjekt.SelectedValueChanged
         If TypeOf Me.cmbProjekt.SelectedValue Is Integer Then
-            Me.cmbZuw.Enabled = True
+            Me.cmdZuw.Enabled = True
         Else
-            Me.cmbZuw.Enabled = False
+            Me.cmdZuw.Enabled = False
         End If
     End Sub
 End Class

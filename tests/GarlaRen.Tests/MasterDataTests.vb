@@ -83,7 +83,7 @@ Public Class MasterDataTests
                      frm.cmbBearbSrc.SelectedValue = 1
                      Assert.Equal({"Alle Bearbeiter", "Bernd Brandt", "Clara Conrad"}, Items(frm.cmbBearbDest))
                      frm.cmbBearbDest.SelectedValue = 2
-                     frm.cmbZuw.PerformClick()
+                     frm.cmdZuw.PerformClick()
                      Assert.Equal({"Bernd Brandt"}, Items(frm.lstBearb))
                      Assert.Equal({"Alle Bearbeiter", "Clara Conrad"}, Items(frm.cmbBearbDest))
                  End Sub)
@@ -95,11 +95,11 @@ Public Class MasterDataTests
                      Dim frm = DirectCast(dlg, FBearbeiter2Bearb)
                      frm.cmbBearbSrc.SelectedValue = 1
                      frm.cmbBearbDest.SelectedValue = -1
-                     frm.cmbZuw.PerformClick()
+                     frm.cmdZuw.PerformClick()
                      Assert.Equal({"Clara Conrad"}, Items(frm.cmbBearbDest))
                      Assert.Equal({"Alle Bearbeiter", "Bernd Brandt"}, Items(frm.lstBearb))
                      frm.lstBearb.SelectedValue = 2
-                     frm.cmbDelete.PerformClick()
+                     frm.cmdDelete.PerformClick()
                      Assert.Equal({"Alle Bearbeiter"}, Items(frm.lstBearb))
                  End Sub)
         main.tscAuftragFilter.SelectedIndex = 4
@@ -118,9 +118,9 @@ Public Class MasterDataTests
                      frm.cmbBear.SelectedValue = 1
                      Assert.Equal({"Alpha", "Beta", "Gamma"}, Items(frm.cmbProjekt))
                      frm.cmbProjekt.SelectedValue = beta
-                     frm.cmbZuw.PerformClick()
+                     frm.cmdZuw.PerformClick()
                      frm.cmbProjekt.SelectedValue = gamma
-                     frm.cmbZuw.PerformClick()
+                     frm.cmdZuw.PerformClick()
                      Assert.Equal({"Alpha"}, Items(frm.cmbProjekt))
                      Assert.Equal({"Beta (Aufgenommen)", "Gamma (Aufgenommen)"}, Items(frm.lstProjekt))
 
@@ -142,7 +142,7 @@ Public Class MasterDataTests
                      Dim frm = DirectCast(dlg, FBearbeiter2Projekt)
                      frm.cmbBear.SelectedValue = 1
                      frm.lstProjekt.SelectedValue = beta
-                     frm.cmbDelete.PerformClick()
+                     frm.cmdDelete.PerformClick()
                      Assert.Equal({"Gamma (Nicht aufgenommen)"}, Items(frm.lstProjekt))
                  End Sub)
         Assert.Equal(1L, Db.GetValue("SELECT COUNT(*) FROM ATB_Bearbeiter_zu_Projekt"))
