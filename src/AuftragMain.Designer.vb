@@ -74,7 +74,7 @@ Partial Class AuftragMain
         Me.colSum_Bearbeiter = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colSum_Project = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colSum_Teilprodukt = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.colSum_Auftrgstyp = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colSum_Auftragstyp = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colSum_Flaeche = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colSum_Anzahl = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.colSum_Aufwand = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -522,7 +522,7 @@ Partial Class AuftragMain
         DataGridViewCellStyle9.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dgSums.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle9
         Me.dgSums.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgSums.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colSum_Bearbeiter, Me.colSum_Project, Me.colSum_Teilprodukt, Me.colSum_Auftrgstyp, Me.colSum_Flaeche, Me.colSum_Anzahl, Me.colSum_Aufwand, Me.colSum_Erledigt, Me.colAggCount, Me.DataGridViewTextBoxColumn13})
+        Me.dgSums.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colSum_Bearbeiter, Me.colSum_Project, Me.colSum_Teilprodukt, Me.colSum_Auftragstyp, Me.colSum_Flaeche, Me.colSum_Anzahl, Me.colSum_Aufwand, Me.colSum_Erledigt, Me.colAggCount, Me.DataGridViewTextBoxColumn13})
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle10.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle10.Font = New System.Drawing.Font("Arial", 9.0!)
@@ -581,13 +581,13 @@ Partial Class AuftragMain
         Me.colSum_Teilprodukt.ReadOnly = True
         Me.colSum_Teilprodukt.Width = 180
         '
-        'colSum_Auftrgstyp
+        'colSum_Auftragstyp
         '
-        Me.colSum_Auftrgstyp.DataPropertyName = "auftragstyp"
-        Me.colSum_Auftrgstyp.HeaderText = "Auftragstyp"
-        Me.colSum_Auftrgstyp.Name = "colSum_Auftrgstyp"
-        Me.colSum_Auftrgstyp.ReadOnly = True
-        Me.colSum_Auftrgstyp.Width = 200
+        Me.colSum_Auftragstyp.DataPropertyName = "auftragstyp"
+        Me.colSum_Auftragstyp.HeaderText = "Auftragstyp"
+        Me.colSum_Auftragstyp.Name = "colSum_Auftragstyp"
+        Me.colSum_Auftragstyp.ReadOnly = True
+        Me.colSum_Auftragstyp.Width = 200
         '
         'colSum_Flaeche
         '
@@ -863,7 +863,7 @@ Partial Class AuftragMain
     Friend WithEvents colSum_Bearbeiter As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSum_Project As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSum_Teilprodukt As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents colSum_Auftrgstyp As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colSum_Auftragstyp As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSum_Flaeche As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSum_Anzahl As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents colSum_Aufwand As System.Windows.Forms.DataGridViewTextBoxColumn

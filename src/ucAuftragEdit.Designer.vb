@@ -51,8 +51,8 @@ Partial Class ucAuftragEdit
         Me.numFlaeche = New System.Windows.Forms.NumericUpDown()
         Me.numStk = New System.Windows.Forms.NumericUpDown()
         Me.numHour = New System.Windows.Forms.NumericUpDown()
-        Me.txtAuftrgsnummerT2 = New System.Windows.Forms.TextBox()
-        Me.txtAuftrgsnummerT1 = New System.Windows.Forms.TextBox()
+        Me.txtAuftragsnummerT2 = New System.Windows.Forms.TextBox()
+        Me.txtAuftragsnummerT1 = New System.Windows.Forms.TextBox()
         Me.picTeilprodukt = New System.Windows.Forms.PictureBox()
         Me.picAuftragstyp = New System.Windows.Forms.PictureBox()
         Me.picEditProjects = New System.Windows.Forms.PictureBox()
@@ -180,8 +180,8 @@ Partial Class ucAuftragEdit
         Me.tabPanel.Controls.Add(Me.numFlaeche, 1, 14)
         Me.tabPanel.Controls.Add(Me.numStk, 1, 15)
         Me.tabPanel.Controls.Add(Me.numHour, 1, 16)
-        Me.tabPanel.Controls.Add(Me.txtAuftrgsnummerT2, 2, 0)
-        Me.tabPanel.Controls.Add(Me.txtAuftrgsnummerT1, 1, 0)
+        Me.tabPanel.Controls.Add(Me.txtAuftragsnummerT2, 2, 0)
+        Me.tabPanel.Controls.Add(Me.txtAuftragsnummerT1, 1, 0)
         Me.tabPanel.Controls.Add(Me.picTeilprodukt, 4, 8)
         Me.tabPanel.Controls.Add(Me.picAuftragstyp, 4, 9)
         Me.tabPanel.Controls.Add(Me.picEditProjects, 4, 7)
@@ -434,25 +434,25 @@ Partial Class ucAuftragEdit
         Me.numHour.Size = New System.Drawing.Size(77, 20)
         Me.numHour.TabIndex = 13
         '
-        'txtAuftrgsnummerT2
+        'txtAuftragsnummerT2
         '
-        Me.txtAuftrgsnummerT2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
-        Me.txtAuftrgsnummerT2.Location = New System.Drawing.Point(221, 3)
-        Me.txtAuftrgsnummerT2.Name = "txtAuftrgsnummerT2"
-        Me.txtAuftrgsnummerT2.ReadOnly = True
-        Me.txtAuftrgsnummerT2.Size = New System.Drawing.Size(100, 20)
-        Me.txtAuftrgsnummerT2.TabIndex = 1
-        Me.txtAuftrgsnummerT2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtAuftragsnummerT2.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
+        Me.txtAuftragsnummerT2.Location = New System.Drawing.Point(221, 3)
+        Me.txtAuftragsnummerT2.Name = "txtAuftragsnummerT2"
+        Me.txtAuftragsnummerT2.ReadOnly = True
+        Me.txtAuftragsnummerT2.Size = New System.Drawing.Size(100, 20)
+        Me.txtAuftragsnummerT2.TabIndex = 1
+        Me.txtAuftragsnummerT2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'txtAuftrgsnummerT1
+        'txtAuftragsnummerT1
         '
-        Me.txtAuftrgsnummerT1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
-        Me.txtAuftrgsnummerT1.Location = New System.Drawing.Point(138, 3)
-        Me.txtAuftrgsnummerT1.Name = "txtAuftrgsnummerT1"
-        Me.txtAuftrgsnummerT1.ReadOnly = True
-        Me.txtAuftrgsnummerT1.Size = New System.Drawing.Size(77, 20)
-        Me.txtAuftrgsnummerT1.TabIndex = 0
-        Me.txtAuftrgsnummerT1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtAuftragsnummerT1.BackColor = TORTERIO.TORTERIO_Theming.Theming.CurrentTheme.InfoColor
+        Me.txtAuftragsnummerT1.Location = New System.Drawing.Point(138, 3)
+        Me.txtAuftragsnummerT1.Name = "txtAuftragsnummerT1"
+        Me.txtAuftragsnummerT1.ReadOnly = True
+        Me.txtAuftragsnummerT1.Size = New System.Drawing.Size(77, 20)
+        Me.txtAuftragsnummerT1.TabIndex = 0
+        Me.txtAuftragsnummerT1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'picTeilprodukt
         '
@@ -677,8 +677,8 @@ Partial Class ucAuftragEdit
     Friend WithEvents numFlaeche As System.Windows.Forms.NumericUpDown
     Friend WithEvents numStk As System.Windows.Forms.NumericUpDown
     Friend WithEvents numHour As System.Windows.Forms.NumericUpDown
-    Friend WithEvents txtAuftrgsnummerT2 As System.Windows.Forms.TextBox
-    Friend WithEvents txtAuftrgsnummerT1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAuftragsnummerT2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtAuftragsnummerT1 As System.Windows.Forms.TextBox
     Friend WithEvents picEditProjects As System.Windows.Forms.PictureBox
     Friend WithEvents picTeilprodukt As System.Windows.Forms.PictureBox
     Friend WithEvents picAuftragstyp As System.Windows.Forms.PictureBox

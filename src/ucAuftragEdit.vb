@@ -348,8 +348,8 @@ Public Class ucAuftragEdit
             ' GetParameters joins them again, so an update writes the number back unchanged. A
             ' shorter value throws here, and the catch below then skips every remaining field,
             ' shows the error and blocks saving.
-            txtAuftrgsnummerT1.Text = m_EditData("auftragsnummer").ToString.Substring(0, 4)
-            txtAuftrgsnummerT2.Text = Mid(m_EditData("auftragsnummer"), 5)
+            txtAuftragsnummerT1.Text = m_EditData("auftragsnummer").ToString.Substring(0, 4)
+            txtAuftragsnummerT2.Text = Mid(m_EditData("auftragsnummer"), 5)
 
             datAuftragsdatum.Value = m_EditData("Auftragsdatum")
             ' The department is set before the client, because its SelectedValueChanged reloads
@@ -487,8 +487,8 @@ Public Class ucAuftragEdit
             NewAufKtnr &= Strings.Right("00000" & Val(Mid(MaxAufKtnr, 5)) + 1, 5)
             ' GetParameters reads the number back from these two boxes, so they must be filled
             ' before the insert runs.
-            txtAuftrgsnummerT1.Text = NewAufKtnr.Substring(0, 4)
-            txtAuftrgsnummerT2.Text = Mid(NewAufKtnr, 5)
+            txtAuftragsnummerT1.Text = NewAufKtnr.Substring(0, 4)
+            txtAuftragsnummerT2.Text = Mid(NewAufKtnr, 5)
 
             Dim strSQL As String = "INSERT INTO ATB_Auftragserfassung ([Projekt-id],Auftragsdatum,Auftragsnummer,Auftraggeber,Bearbeiter,"
             strSQL &= vbCrLf
@@ -548,7 +548,7 @@ Public Class ucAuftragEdit
         NewParam = m_ds.GetNewParameter("aufdat", datAuftragsdatum.Value)
         NewParam.DbType = DbType.DateTime
         Params.Add(NewParam)
-        Params.Add(m_ds.GetNewParameter("aufnummer", txtAuftrgsnummerT1.Text & txtAuftrgsnummerT2.Text))
+        Params.Add(m_ds.GetNewParameter("aufnummer", txtAuftragsnummerT1.Text & txtAuftragsnummerT2.Text))
         Params.Add(m_ds.GetNewParameter("auftraggeber", cmbAuftraggeber.SelectedValue))
         Params.Add(m_ds.GetNewParameter("bearbeiter", cmbBearbeiter.SelectedValue))
         Params.Add(m_ds.GetNewParameter("prodid", cmbAuftragstyp.SelectedValue))

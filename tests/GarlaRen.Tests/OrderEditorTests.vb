@@ -91,7 +91,7 @@ Public Class OrderEditorTests
         main.tsbEdit.PerformClick()
         Dim ed = Editor(main)
         Assert.Equal("Auftrag bearbeiten", ed.lblAuftrag.Text)
-        Assert.Equal({"2026", "00005"}, {ed.txtAuftrgsnummerT1.Text, ed.txtAuftrgsnummerT2.Text})
+        Assert.Equal({"2026", "00005"}, {ed.txtAuftragsnummerT1.Text, ed.txtAuftragsnummerT2.Text})
         Assert.Equal("BAU2", ed.cmbDSTNRK.SelectedValue)
         Assert.Equal("K201", ed.cmbAuftraggeber.SelectedValue)
         Assert.Equal(m_Gamma, ed.cmbProjekt.SelectedValue)
@@ -112,7 +112,7 @@ Public Class OrderEditorTests
         ' Through the order number's link; Cancel goes back without reloading the list.
         Raise(main.dgAuftrag, "OnCellContentClick", New DataGridViewCellEventArgs(main.colAuftragsnummer.Index, 0))
         ed = Editor(main)
-        Assert.Equal("00005", ed.txtAuftrgsnummerT2.Text)
+        Assert.Equal("00005", ed.txtAuftragsnummerT2.Text)
         AddOrder(1, m_Alpha, m_Pflege, 202600006)
         ed.cmdCancel.PerformClick()
         Assert.Null(Editor(main))
