@@ -161,7 +161,7 @@ Public Class AuftragMain
 
                 ' The combos and sums are built from the filtered rows, so they only offer values
                 ' that are actually listed.
-                Dim dt As DataTable = DirectCast(myDV.ToTable, DataTable)
+                Dim dt As DataTable = myDV.ToTable
                 Me.FillDistinctSortCombos(dt, Nothing)
 
                 Me.UpdateSum(dt)
@@ -193,9 +193,9 @@ Public Class AuftragMain
                 If Me.tscBearbeiter.ComboBox.DataSource Is Nothing Then Me.tscBearbeiter.Items.Clear()
                 Me.tscBearbeiter.ComboBox.DisplayMember = "name_bearbeiter"
                 Me.tscBearbeiter.ComboBox.ValueMember = "uid_bearbeiter"
-                Me.tscBearbeiter.ComboBox.DataSource = DirectCast(dt, DataTable)
+                Me.tscBearbeiter.ComboBox.DataSource = dt
             Else
-                Me.tscBearbeiter.ComboBox.DataSource = DirectCast(Nothing, DataTable)
+                Me.tscBearbeiter.ComboBox.DataSource = Nothing
                 Me.tscBearbeiter.Items.Add("keine Bearbeiter geladen.")
                 Me.tscBearbeiter.SelectedIndex = 0
                 Me.tscBearbeiter.Enabled = False
@@ -243,19 +243,19 @@ Public Class AuftragMain
                 If cmb.ComboBox.DataSource Is Nothing Then cmb.Items.Clear()
                 cmb.ComboBox.DisplayMember = DisplayColumn
                 cmb.ComboBox.ValueMember = ValueColumn
-                cmb.ComboBox.DataSource = DirectCast(dt, DataTable)
+                cmb.ComboBox.DataSource = dt
                 If selVal IsNot Nothing Then cmb.ComboBox.SelectedValue = selVal
                 If cmb.ComboBox.SelectedValue Is Nothing Then cmb.ComboBox.SelectedValue = "-1"
 
             Else
                 cmb.ComboBox.DisplayMember = String.Empty
                 cmb.ComboBox.ValueMember = String.Empty
-                cmb.ComboBox.DataSource = DirectCast(Nothing, DataTable)
+                cmb.ComboBox.DataSource = Nothing
 
                 If cmb.ComboBox.DataSource IsNot Nothing Then
                     DirectCast(cmb.ComboBox.DataSource, DataTable).Rows.Clear()
                     DirectCast(cmb.ComboBox.DataSource, DataTable).Columns.Clear()
-                    cmb.ComboBox.DataSource = DirectCast(Nothing, DataTable)
+                    cmb.ComboBox.DataSource = Nothing
                 Else
                     cmb.Items.Add(EmptyText)
                     cmb.SelectedIndex = 0
@@ -305,8 +305,7 @@ Public Class AuftragMain
             table.AcceptChanges()
         End If
 
-        Dim view2 = New DataView(table, "", "", DataViewRowState.CurrentRows)
-        Return view2
+        Return New DataView(table, "", "", DataViewRowState.CurrentRows)
     End Function
 
     Private Sub DistinctSortCombo_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -519,7 +518,7 @@ Public Class AuftragMain
             If TypeOf Me.dgAuftrag.DataSource Is DataTable Then
                 dt = DirectCast(Me.dgAuftrag.DataSource, DataTable)
             ElseIf TypeOf Me.dgAuftrag.DataSource Is DataView Then
-                dt = DirectCast(DirectCast(Me.dgAuftrag.DataSource, DataView).ToTable, DataTable)
+                dt = DirectCast(Me.dgAuftrag.DataSource, DataView).ToTable
             End If
 
             ' alle ids ermitteln...
@@ -789,8 +788,8 @@ Public Class AuftragMain
 
                 ' Each column is stored by its Name, with Width and DisplayIndex as separate
                 ' entries. Renaming a column loses its saved layout.
-                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name.ToString, "Width", col.Width)
-                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name.ToString, "Index", col.DisplayIndex)
+                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name, "Width", col.Width)
+                BLL.FMWPFLayer.SaveListenansicht(Me.m_datasource, ProvidedName, "Uebersicht", Me.m_UID, col.Name, "Index", col.DisplayIndex)
 
             Next
             MsgBox("Speichern der Ansichtseinstellungen erfolgreich", MsgBoxStyle.Information)
