@@ -26,7 +26,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J14_StaffAddAndDelete()
+    Public Sub StaffAddAndDelete()
         AddStaff(1)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001)
@@ -54,7 +54,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J14_DeleteIsOffOnceNoStaffIsSelected()
+    Public Sub DeleteIsOffOnceNoStaffIsSelected()
         AddStaff(1, 2)
         Dim main = Start(1)
         InDialog(Sub() main.tsbEditUsers.PerformClick(),
@@ -71,7 +71,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J15_StaffToStaffAssignments()
+    Public Sub StaffToStaffAssignments()
         AddStaff(1, 2, 3)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(2, proj, prod, 202600002)
@@ -108,7 +108,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J16_StaffToProjectIncludesAndExcludes()
+    Public Sub StaffToProjectIncludesAndExcludes()
         AddStaff(1)
         Dim beta = AddProject("Beta"), alpha = AddProject("Alpha"), gamma = AddProject("Gamma")
         Dim main = Start(1)
@@ -149,7 +149,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J17_ProjectsAddDeleteEditAndMerge()
+    Public Sub ProjectsAddDeleteEditAndMerge()
         AddStaff(1)
         Dim prod = AddProduct("Kartierung", "Neuaufnahme")
         Dim used = AddProject("Benutzt"), other = AddProject("Zweit")
@@ -198,7 +198,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J17_MergeKeepsTheTargetProject()
+    Public Sub MergeKeepsTheTargetProject()
         AddStaff(1)
         Dim prod = AddProduct("Kartierung", "Neuaufnahme")
         Dim quelle = AddProject("Quelle"), ziel = AddProject("Ziel")
@@ -227,7 +227,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J17_AddsProjectFromConstructionProjectOnce()
+    Public Sub AddsProjectFromConstructionProjectOnce()
         AddStaff(1)
         Dim main = Start(1)
         OpenEditorIcon(main, "projects",
@@ -247,7 +247,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J17_EditedDescriptionIsStored()
+    Public Sub EditedDescriptionIsStored()
         AddStaff(1)
         AddProject("Alpha", "alt")
         Dim main = Start(1)
@@ -265,7 +265,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J18_ProductCatalogueAddAndDelete()
+    Public Sub ProductCatalogueAddAndDelete()
         AddStaff(1)
         Dim used = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, AddProject("Alpha"), used, 202600001)
@@ -293,7 +293,7 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
-    Public Sub J18_FailedReloadOfCatalogueIsShown()
+    Public Sub FailedReloadOfCatalogueIsShown()
         AddStaff(1)
         AddProduct("Kartierung", "Neuaufnahme")
         Dim main = Start(1)

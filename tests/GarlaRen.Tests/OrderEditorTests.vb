@@ -33,7 +33,7 @@ Public Class OrderEditorTests
     End Function
 
     <Fact>
-    Public Sub J6_NewOrderCascadesValidatesNumbersAndSaves()
+    Public Sub NewOrderCascadesValidatesNumbersAndSaves()
         Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Projekt (UID, [Projekt-id], Aufnehmen) VALUES (2, @p, 0)", Db.GetNewParameter("p", m_Beta))
         AddOrder(1, m_Alpha, m_Pflege, (Date.Today.Year - 1) * 100000 + 7)
         Dim main = Start(1)
@@ -84,7 +84,7 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
-    Public Sub J7_EditShowsStoredValuesAndUpdatesSameRow()
+    Public Sub EditShowsStoredValuesAndUpdatesSameRow()
         Dim id = AddOrder(1, m_Gamma, m_Pflege, 202600005, erledigt:=30, client:="K201", desc:="Alt", flaeche:=2.5D)
         Dim main = Start(1)
         SelectRow(main.dgAuftrag, 0)
@@ -120,7 +120,7 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
-    Public Sub J7_EditWithOnlyExcludedProjectsListsAllOthers()
+    Public Sub EditWithOnlyExcludedProjectsListsAllOthers()
         Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Projekt (UID, [Projekt-id], Aufnehmen) VALUES (2, @p, 0)", Db.GetNewParameter("p", m_Beta))
         AddOrder(1, m_Gamma, m_Pflege, 202600005)
         Dim main = Start(1)
@@ -130,7 +130,7 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
-    Public Sub J7_StoredValueTheEditorCannotShowIsReportedAndNotOverwritten()
+    Public Sub StoredValueTheEditorCannotShowIsReportedAndNotOverwritten()
         AddOrder(1, m_Gamma, m_Pflege, 202600005, erledigt:=30)
         Db.ExcecuteNonQuery("UPDATE ATB_Auftragserfassung SET Aufwand=150")
         Dim main = Start(1)
@@ -146,7 +146,7 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
-    Public Sub J9_LongTextEditorTakesTextOnlyOnOK()
+    Public Sub LongTextEditorTakesTextOnlyOnOK()
         Dim main = Start(1)
         main.tsbNew.PerformClick()
         Dim ed = Editor(main)
@@ -171,7 +171,7 @@ Public Class OrderEditorTests
     End Sub
 
     <Fact>
-    Public Sub J10_ReminderAddressIsProposedSavedAndShownAgain()
+    Public Sub ReminderAddressIsProposedSavedAndShownAgain()
         Dim main = Start(1)
         main.tsbNew.PerformClick()
         Dim ed = Editor(main)

@@ -6,7 +6,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J1_StartShowsOwnOpenOrdersWithDecryptedProjectsAndSums()
+    Public Sub StartShowsOwnOpenOrdersWithDecryptedProjectsAndSums()
         AddStaff(1, 2)
         Dim alpha = AddProject("Alpha"), beta = AddProject("Beta")
         Dim prod = AddProduct("Kartierung", "Neuaufnahme")
@@ -27,7 +27,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J1_StartWithoutSignedInUserStillSetsUpTheList()
+    Public Sub StartWithoutSignedInUserStillSetsUpTheList()
         Dim main As AuftragMain = Nothing
         Assert.Null(Message(Sub() main = Start(99), "OK"))
         Assert.Equal(0, main.tscAuftragFilter.SelectedIndex)
@@ -35,7 +35,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J1_LoadErrorIsShown()
+    Public Sub LoadErrorIsShown()
         Dim frm = Host.Program.CreateHostForm(ConnectionString, "Reports", 1)
         XMLProject.ActiveProject.AddDataSource(GarlaRen.My.Settings.DataSource, New TORTERIODataSource(ConnectionString.Replace("Database=garlaren", "Database=fehlt")))
         Assert.Contains("Fehler beim Laden", Message(Sub() frm.Show(), "OK"))
@@ -46,7 +46,7 @@ Public Class OrderListTests
     End Function
 
     <Fact>
-    Public Sub J2_MainFilterShowsOwnAssignedAndOpenOrders()
+    Public Sub MainFilterShowsOwnAssignedAndOpenOrders()
         AddStaff(1, 2, 3)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001)
@@ -70,7 +70,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J2_FailedReloadIsShownAndLeavesNoStaleList()
+    Public Sub FailedReloadIsShownAndLeavesNoStaleList()
         AddStaff(1)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001)
@@ -90,7 +90,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J3_ColumnFiltersNarrowListAndOtherCombos()
+    Public Sub ColumnFiltersNarrowListAndOtherCombos()
         AddStaff(1)
         Dim alpha = AddProject("Alpha"), beta = AddProject("Beta")
         Dim quoted = AddProduct("Plan'A", "Neuaufnahme"), other = AddProduct("Kartierung", "Pflege")
@@ -120,7 +120,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J4_DateRangeKeepsWholeLastDayAndCanBeSwitchedOff()
+    Public Sub DateRangeKeepsWholeLastDayAndCanBeSwitchedOff()
         AddStaff(1)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001, datum:=#3/1/2026 8:00:00 AM#)
@@ -157,7 +157,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J5_SumsByStaffAndRollUpsWithSubtotalColours()
+    Public Sub SumsByStaffAndRollUpsWithSubtotalColours()
         AddStaff(1, 2)
         Db.ExcecuteNonQuery("INSERT INTO ATB_Bearbeiter_zu_Bearbeiter (S_UID, D_UID) VALUES (1, 2)")
         Dim alpha = AddProject("Alpha"), beta = AddProject("Beta"), prod = AddProduct("Kartierung", "Neuaufnahme")
@@ -199,7 +199,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J8_DeleteAsksAndRemovesOnlyOnYes()
+    Public Sub DeleteAsksAndRemovesOnlyOnYes()
         AddStaff(1)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001)
@@ -218,7 +218,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J9_SelectingAnOrderShowsItsDescription()
+    Public Sub SelectingAnOrderShowsItsDescription()
         AddStaff(1)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(1, proj, prod, 202600001, desc:="Erste Beschreibung")
@@ -229,7 +229,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J11_SavedLayoutIsAppliedForThatUserOnly()
+    Public Sub SavedLayoutIsAppliedForThatUserOnly()
         AddStaff(1, 2)
         Dim main = Start(1)
         Dim layout = Function(m As AuftragMain) m.dgAuftrag.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Width & "/" & c.DisplayIndex).ToList
@@ -245,7 +245,7 @@ Public Class OrderListTests
     End Sub
 
     <Fact>
-    Public Sub J19_RightsGateButtonsLinkAndEditorIcons()
+    Public Sub RightsGateButtonsLinkAndEditorIcons()
         AddStaff(1, 3, 4)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         AddOrder(4, proj, prod, 202600001)

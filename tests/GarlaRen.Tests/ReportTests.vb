@@ -20,7 +20,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub J12_ReportsShowListedOrdersAndWindowsAreArranged()
+    Public Sub ReportsShowListedOrdersAndWindowsAreArranged()
         AddStaff(1, 2)
         Dim proj = AddProject("Alpha"), prod = AddProduct("Kartierung", "Neuaufnahme")
         Dim first = AddOrder(1, proj, prod, 202600001), second = AddOrder(1, proj, prod, 202600002)
@@ -53,7 +53,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub J12_NoListedOrderGivesMessageAndNoWindow()
+    Public Sub NoListedOrderGivesMessageAndNoWindow()
         AddStaff(1)
         Dim main = Start(1)
         Assert.Contains("Keine Aufträge in der aktuellen Auswahl vorhanden!", Message(Sub() ClickReports(main), "OK"))
@@ -61,7 +61,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub J13_PersonSearchListsMatchingPersons()
+    Public Sub PersonSearchListsMatchingPersons()
         Dim main = Start(1)
         InDialog(Sub() main.tsbSuchePerson.PerformClick(),
                  Sub(dlg)
