@@ -72,7 +72,7 @@ Public Class FBearbeiter
 
         lvi = Me.lstUser.SelectedItems(0)
 
-        ' A processor still referenced by any order in ATB_Auftragserfassung is never deleted.
+        ' A staff member still referenced by any order in ATB_Auftragserfassung is never deleted.
         If CInt(m_ds.GetValue("SELECT Count(bearbeiter) FROM ATB_Auftragserfassung WHERE bearbeiter=" & CLng(lvi.SubItems.Item("UID").Text))) = 0 Then
             If MsgBox("Wollen Sie diesen Bearbeiter wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Bearbeiter löschen...") = MsgBoxResult.Yes Then
 
@@ -99,7 +99,7 @@ Public Class FBearbeiter
 
         m_ds.ExcecuteNonQuery("INSERT INTO ATB_BEARBEITER (UID,Kurzzeichen) VALUES (" & CLng(cmbUsers.SelectedValue) & ",'xxx')")
 
-        ' Both controls are refilled so the new processor moves from the combo to the list.
+        ' Both controls are refilled so the new staff member moves from the combo to the list.
         FillCmb()
         FillList()
 
