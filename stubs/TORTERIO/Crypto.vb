@@ -33,9 +33,9 @@ Namespace Crypto
             Using aes As Aes = Aes.Create()
                 aes.Key = Convert.FromBase64String(base64Key)
                 Dim iv(15) As Byte
-                Array.Copy(data, iv, 16)
+                Array.Copy(data, iv, iv.Length)
                 aes.IV = iv
-                Return Encoding.UTF8.GetString(aes.CreateDecryptor().TransformFinalBlock(data, 16, data.Length - 16))
+                Return Encoding.UTF8.GetString(aes.CreateDecryptor().TransformFinalBlock(data, iv.Length, data.Length - iv.Length))
             End Using
         End Function
     End Class
