@@ -95,6 +95,8 @@ Public Class FProjekte
         dt = dtView.ToTable()
 
         lstProjekte.Items.Clear()
+        ' Mono raises no ItemSelectionChanged for cleared or removed items, so cmdDelete is turned off here.
+        cmdDelete.Enabled = False
         For Each r As DataRow In dt.Rows
             Dim item As ListViewItem = lstProjekte.Items.Add(r("Name"))
             item.Name = "Name"
@@ -129,6 +131,7 @@ Public Class FProjekte
             If MsgBox("Wollen Sie dieses Projekt wirklich löschen?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Projekt löschen...") = MsgBoxResult.Yes Then
                 m_ds.RunQuery("DELETE FROM ATB_Projekte WHERE [auto-ID]=" & CInt(l_row("auto-id")))
                 lstProjekte.Items.Remove(l_item)
+                cmdDelete.Enabled = False
                 FillCmb()
             End If
         Else

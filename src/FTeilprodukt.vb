@@ -69,6 +69,8 @@ Public Class FTeilprodukt
 
     Private Sub FillList()
         lstItems.Items.Clear()
+        ' Mono raises no SelectedIndexChanged for cleared items, so cmdDelete is turned off here.
+        cmdDelete.Enabled = False
         If Not m_dtprod Is Nothing AndAlso m_dtprod.Rows.Count > 0 Then
 
             Dim dv As New DataView(m_dtprod, "", "Teilprodukt,Auftragstyp", DataViewRowState.CurrentRows)

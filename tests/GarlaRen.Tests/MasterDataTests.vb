@@ -227,6 +227,24 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub DeleteIsOffOnceNoProjectIsSelected()
+        AddStaff(1)
+        AddProject("Alpha") : AddProject("Beta")
+        Dim main = Start(1)
+        OpenEditorIcon(main, "projects",
+            Sub(dlg)
+                Dim frm = DirectCast(dlg, FProjekte)
+                frm.lstProjekte.Items(1).Selected = True
+                Message(Sub() frm.cmdDelete.PerformClick(), "Yes")
+                Assert.False(frm.cmdDelete.Enabled)
+                frm.lstProjekte.Items(0).Selected = True
+                frm.cmbProjects.Text = "Gamma"
+                Message(Sub() frm.cmdAdd.PerformClick(), "OK")
+                Assert.False(frm.cmdDelete.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AddsProjectFromConstructionProjectOnce()
         AddStaff(1)
         Dim main = Start(1)
@@ -288,6 +306,7 @@ Public Class MasterDataTests
                 frm.lstItems.Items(1).Selected = True
                 frm.cmdDelete.PerformClick()
                 Assert.Equal({"Kartierung|Neuaufnahme"}, ListTexts(frm.lstItems))
+                Assert.False(frm.cmdDelete.Enabled)
             End Sub)
         Assert.Equal({"Kartierung|Neuaufnahme"}, Decrypted("SELECT Teilprodukt, Auftragstyp FROM ATB_Produktkatalog"))
     End Sub
