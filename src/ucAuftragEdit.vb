@@ -553,6 +553,14 @@ Public Class ucAuftragEdit
         Params.Add(m_ds.GetNewParameter("bearbeiter", cmbBearbeiter.SelectedValue))
         Params.Add(m_ds.GetNewParameter("prodid", cmbAuftragstyp.SelectedValue))
         Params.Add(m_ds.GetNewParameter("beschr", Beschreibung))
+        ' Mono's NumericUpDown can take the user's first key for a change of its own (its ChangingText
+        ' flag stays set when a value leaves the text as it was), and Value then ignores the text.
+        ' Emptying and setting the text again makes the box read what the user typed.
+        For Each num As NumericUpDown In {numFlaeche, numStk, numHour, numErledigt}
+            Dim typed As String = num.Text
+            num.Text = String.Empty
+            num.Text = typed
+        Next
         Params.Add(m_ds.GetNewParameter("flaeche", numFlaeche.Value))
         Params.Add(m_ds.GetNewParameter("anzahl", numStk.Value))
         Params.Add(m_ds.GetNewParameter("aufwand", numHour.Value))

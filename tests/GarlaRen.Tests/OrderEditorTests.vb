@@ -63,6 +63,8 @@ Public Class OrderEditorTests
 
         Fill(ed, "K101", m_Alpha, "Kartierung", m_Pflege)
         ed.txtBeschreibung.Text = "Neue Beschreibung"
+        ' A key press changes the box's text, not its Value.
+        ed.numStk.Text = "3"
         ed.cmdSave.PerformClick()
         Assert.Null(Editor(main))
         Assert.True(main.panAuftrag.Visible)
@@ -72,6 +74,7 @@ Public Class OrderEditorTests
         Assert.NotEqual("Neue Beschreibung", stored("Beschreibung"))
         Assert.Equal("Neue Beschreibung", AESCrypto.Decrypt(stored("Beschreibung"), Key))
         Assert.Equal("K101", stored("Auftraggeber"))
+        Assert.Equal(3, CInt(stored("Anzahl")))
         Assert.Equal(1L, Db.GetValue("SELECT COUNT(*) FROM T_TERMIN WHERE ObjektId=@id", Db.GetNewParameter("id", stored("Auto-id"))))
         Assert.Contains(Date.Today.Year * 100000 + 1, Rows(main.dgAuftrag).Select(Function(r) CInt(r("auftragsnummer"))))
 
